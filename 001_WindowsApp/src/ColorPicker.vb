@@ -1,0 +1,12 @@
+Public Class ColorPicker
+    Private Sub btnQuit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnQuit.Click
+        ColorPickerCanvas.Close()
+        Me.Close()
+    End Sub
+
+    Private Sub Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim canvas As New ColorPickerCanvas()
+        ' Shows the default instance, the same one btnQuit_Click closes.
+        ColorPickerCanvas.Show()
+    End Sub
+End Class

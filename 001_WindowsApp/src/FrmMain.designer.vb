@@ -1,0 +1,56 @@
+Partial Class FrmMain
+    Inherits DevExpress.XtraBars.Ribbon.RibbonForm
+
+    Friend WithEvents RibbonPageGroup12 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents RibbonPageGroup9 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents TxtUrlLogo As DevExpress.XtraBars.BarEditItem
+    Friend WithEvents RepositoryItemTextEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
+    Friend WithEvents RibbonPageSolidBackColor As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents TxtLogoUrlTarget As DevExpress.XtraBars.BarEditItem
+    Friend WithEvents RepositoryItemComboBox1 As DevExpress.XtraEditors.Repository.RepositoryItemComboBox
+    Friend WithEvents BarButtonItem1 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem2 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents TxtBackColor As DevExpress.XtraBars.BarEditItem
+    Friend WithEvents RepositoryTxtBackColor As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
+    Friend WithEvents BarButtonItem3 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BtnColor1 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem4 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RibbonPageGroup15 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents RibbonGalleryBarItem1 As DevExpress.XtraBars.RibbonGalleryBarItem
+    Friend WithEvents BtnSelectBackcolor As DevExpress.XtraBars.BarEditItem
+    Friend WithEvents RepositoryItemColorEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemColorEdit
+    Friend WithEvents BarButtonItem8 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BtnSelectForecolor As DevExpress.XtraBars.BarEditItem
+    Friend WithEvents RepositoryItemForeColor As DevExpress.XtraEditors.Repository.RepositoryItemColorEdit
+    Friend WithEvents TxtForeColor As DevExpress.XtraBars.BarEditItem
+    Friend WithEvents RepositoryItemTxtForeColor As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
+    Friend WithEvents BtnPickForeColor As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RibbonPageGroup16 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents RepositoryItemCheckEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents RepositoryItemCheckEdit3 As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents RIChkToolbarFirstLast As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents RepositoryItemCheckEdit5 As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents RepositoryItemCheckEdit6 As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents RepositoryItemCheckEdit7 As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents RibbonPageGroup18 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents RibbonPageGroup17 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents RepositoryItemCheckEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents RepositoryItemCheckEdit8 As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents RepositoryItemCheckEdit9 As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents RepositoryItemCheckEdit10 As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents GalleryCurrentToolbar As DevExpress.XtraBars.RibbonGalleryBarItem
+    Friend WithEvents RepositoryItemMRUEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemMRUEdit
+    Friend WithEvents BarButtonItem10 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RepositoryItemFontEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemFontEdit
+    Friend WithEvents BtnNewBookFromTemplate As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BtnNewBook As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents MenuSave As DevExpress.XtraBars.PopupMenu
+    Friend WithEvents PopupMenu3 As DevExpress.XtraBars.PopupMenu
+    Friend WithEvents PopupMenu4 As DevExpress.XtraBars.PopupMenu
+    Friend WithEvents BarButtonGroup1 As DevExpress.XtraBars.BarButtonGroup
+    Friend WithEvents BarButtonGroup2 As DevExpress.XtraBars.BarButtonGroup
+    Friend WithEvents BtnSave As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BtnSaveBook As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BtnSaveBookAs As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BtnPreview As DevExpress.XtraBars.BarButtonItem
+End Class
