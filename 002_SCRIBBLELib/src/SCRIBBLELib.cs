@@ -255,4 +255,16 @@ namespace SCRIBBLELib
         [DispId(125)]
         void ClearSelectionRect();
     }
+    /// <summary>The coclass interface of the viewer: the runtime creates ImageViewerClass for it.</summary>
+    [ComImport]
+    [Guid("C9460281-3EED-11D0-A647-00A0C91EF7B9")]
+    [CoClass(typeof(ImageViewerClass))]
+    public interface ImageViewer : _DImageViewer
+    {
+    }
+
+    /// <summary>The events interface ImageViewerClass names; the class declares no events.</summary>
+    public interface _DImageViewerEvents_Event
+    {
+    }
 }
