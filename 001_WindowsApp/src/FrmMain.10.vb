@@ -282,6 +282,18 @@ Partial Public Class FrmMain
 
     End Sub
 
+    ''' <summary>
+    ''' Checks the toolbar item whose Tag (the .skn name) is the book's SkinName and unchecks the
+    ''' others, so the gallery shows which toolbar the opened book uses.
+    ''' </summary>
+    Private Sub SetActiveToolbar()
+
+        For Each gi As GalleryItem In GalleryCurrentToolbar.Gallery.Groups(0).Items
+            gi.Checked = (CStr(gi.Tag) = SkinName)
+        Next
+
+    End Sub
+
 #End Region
 
 

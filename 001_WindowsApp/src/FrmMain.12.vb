@@ -269,6 +269,21 @@ Partial Public Class FrmMain
         If Gallery1.Items.Count = 0 Then Generate_Code("ALL")
 
     End Sub
+    ''' <summary>
+    ''' Calls the function ProcedureName of the book shown in the Flash preview with one number,
+    ''' e.g. VBGotoPage with the page to turn to. The preview is the control Generate_Code last
+    ''' rebuilt. A preview that is not there or whose movie is not loaded yet is left alone.
+    ''' </summary>
+    Private Sub CallFlashProcedure(ByVal ProcedureName As String, ByVal Argument As Integer)
+        Dim Flashbook As AxShockwaveFlashObjects.AxShockwaveFlash = Flashbook1
+        If flashsequence = True Then Flashbook = Flashbook2
+        If Flashbook Is Nothing Then Exit Sub
+
+        Try
+            Flashbook.CallFunction("<invoke name=""" & ProcedureName & """ returntype=""xml""><arguments><number>" & CStr(Argument) & "</number></arguments></invoke>")
+        Catch
+        End Try
+    End Sub
     Private Sub BtnPageTearOff_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BtnPageTearOff.ItemClick
         ' The button's Down state is stored as the tear-off flag in column 4. This regenerates
         ' "ALL" rather than only "XML".

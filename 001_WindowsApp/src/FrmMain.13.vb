@@ -316,6 +316,97 @@ Partial Public Class FrmMain
         GalleryColorScheme.Gallery.Groups(0).Visible = True
 
     End Sub
+
+    ''' <summary>
+    ''' Fills ColorArray with the five current colours in SwapColors' slot order (the defaults
+    ''' while no colour is set yet) and loads the schemes of ColorScheme.wbdc and User
+    ''' Defined.wbdc under DataPath into ColorLabels and GalleryColorScheme. Group 0 holds the
+    ''' user's schemes, as BtnSaveColorScheme_ItemClick expects, and is hidden while empty; the
+    ''' supplied schemes get a group after it. A .wbdc file is XML whose root's children are
+    ''' named after the schemes and hold their colours comma-joined; a missing file adds nothing.
+    ''' </summary>
+    Private Sub InitColorScheme()
+
+        ColorArray = New String() {If(Achtergrondkleur, DefaultAchtergrondkleur), If(ToolBarColor, DefaultToolBarColor), _
+            If(ButtonColor, DefaultButtonColor), If(Voorgrondkleur, DefaultVoorgrondkleur), If(ToolTipColor, DefaultTooltipColor)}
+
+        Dim SchemeGroup As New DevExpress.XtraBars.Ribbon.GalleryItemGroup
+        SchemeGroup.Caption = "Color Schemes"
+        GalleryColorScheme.Gallery.Groups(0).Caption = "User Defined"
+        GalleryColorScheme.Gallery.Groups.Add(SchemeGroup)
+
+        ' The user's file is read first, so a scheme saved over a supplied one keeps the user's colours.
+        LoadColorSchemes(DataPath & "\" & ColorSchemeXMLFile_User, GalleryColorScheme.Gallery.Groups(0))
+        LoadColorSchemes(DataPath & ColorSchemeXMLFile, SchemeGroup)
+        GalleryColorScheme.Gallery.Groups(0).Visible = GalleryColorScheme.Gallery.Groups(0).Items.Count > 0
+
+    End Sub
+
+    ''' <summary>
+    ''' Adds each scheme of the file, sorted by name, to ColorLabels and to the group. A name
+    ''' already in ColorLabels is skipped. Underscores in the name are shown as spaces.
+    ''' </summary>
+    Private Sub LoadColorSchemes(ByVal FileName As String, ByVal Group As DevExpress.XtraBars.Ribbon.GalleryItemGroup)
+
+        Dim Schemes As New SortedList(New Settings(FileName).Items)
+
+        For Each Scheme As DictionaryEntry In Schemes
+            If Not ColorLabels.ContainsKey(Scheme.Key) Then
+                ColorLabels.Add(Scheme.Key, Scheme.Value)
+
+                Dim ColorSchemeItem As New DevExpress.XtraBars.Ribbon.GalleryItem
+                ColorSchemeItem.Caption = Replace(CStr(Scheme.Key), "_", " ")
+                ColorSchemeItem.Image = GetColorschemeImage(79, 16, CStr(Scheme.Value))
+                ColorSchemeItem.HoverImage = ColorSchemeItem.Image
+                ColorSchemeItem.Hint = ColorSchemeItem.Caption
+                ColorSchemeItem.Tag = CStr(Scheme.Value)
+                Group.Items.Add(ColorSchemeItem)
+            End If
+        Next
+
+    End Sub
+
+    ''' <summary>
+    ''' Stores the scheme under SchemeName in DataPath\FileName.wbdc, replacing a scheme of that
+    ''' name, and keeps ColorLabels in step. The file keeps only the schemes saved into it.
+    ''' </summary>
+    Private Sub SaveColorScheme(ByVal FileName As String, ByVal ColorSchemeString As String, ByVal SchemeName As String)
+
+        Dim SchemeFile As String = DataPath & "\" & FileName & ".wbdc"
+        Dim Schemes As New Settings(SchemeFile)
+
+        Schemes.Items(SchemeName) = ColorSchemeString
+        Schemes.SaveLang(SchemeFile, "ColorSchemes")
+        ColorLabels(SchemeName) = ColorSchemeString
+
+    End Sub
+
+    ''' <summary>
+    ''' Draws the scheme's colours (six hex digits each, comma-joined) side by side as equal
+    ''' stripes with a black border. A colour that cannot be read leaves its stripe white.
+    ''' </summary>
+    Private Function GetColorschemeImage(ByVal width As Integer, ByVal height As Integer, ByVal ColorSchemeString As String) As Image
+
+        Dim image As Image = New Bitmap(width, height)
+        Dim Colors() As String = Split(ColorSchemeString, ",")
+        Dim StripeWidth As Integer = CInt(Math.Ceiling(width / Colors.Length))
+
+        Using g As Graphics = Graphics.FromImage(image)
+            g.Clear(Color.White)
+            For i As Integer = 0 To Colors.Length - 1
+                Try
+                    Using br As New SolidBrush(ColorTranslator.FromHtml("#" & Trim(Colors(i))))
+                        g.FillRectangle(br, i * StripeWidth, 0, StripeWidth, height)
+                    End Using
+                Catch
+                End Try
+            Next
+            g.DrawRectangle(Pens.Black, 0, 0, width - 1, height - 1)
+        End Using
+
+        Return image
+
+    End Function
     Private Sub BtnImportImage_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BtnImportImage.ItemClick
 
         Dim ImportPath As String = My.Settings.SelectedPathImages

@@ -23,7 +23,7 @@ Partial Public Class FrmMain
     ''' Field initializers run after MyBase.New() and before InitializeComponent. So this single FTP
     ''' object exists for the form's whole lifetime, before any control is built.
     ''' </summary>
-    Dim ftpObj As Chilkat.Ftp2 = New Chilkat.Ftp2()
+    Private WithEvents ftpObj As Chilkat.Ftp2 = New Chilkat.Ftp2()
 
     ''' <summary>
     ''' This is a bare file name with no folder. If it is passed as-is to file APIs, it resolves

@@ -12,12 +12,6 @@ Imports Elegant.Ui
 Partial Public Class FrmMain
     Inherits DevExpress.XtraBars.Ribbon.RibbonForm
 
-    ''' <summary>
-    ''' Declared WithEvents so handlers in this class can bind to the FTP component's events through
-    ''' Handles clauses. Assigning a new instance moves those handlers to it automatically.
-    ''' </summary>
-    Private WithEvents ftpObj As Chilkat.Ftp2
-
     Public Function VoerCommandUit(ByVal Command As String) As String
         Dim myProcess As New Process()
 

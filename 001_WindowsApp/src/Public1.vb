@@ -317,6 +317,16 @@ Module Public1
         End Select
     End Function
 
+    ''' <summary>
+    ''' The HTML Help API (HtmlHelp in hhctrl.ocx, ANSI entry point). Returns the handle of the
+    ''' help window, or 0 when it could not be opened.
+    ''' </summary>
+    Public Declare Function HTMLHelp_BaseCall Lib "hhctrl.ocx" Alias "HtmlHelpA" _
+        (ByVal hwndCaller As IntPtr, ByVal pszFile As String, _
+        ByVal uCommand As Integer, ByVal dwData As Integer) As Integer
+    ''' <summary>Opens the help file on its Contents tab.</summary>
+    Public Const HH_DISPLAY_TOC As Integer = &H1
+
     Public Sub ShowContents(ByVal intHelpFile As Integer)
         ' Here we call the HTMLHelp API function with the HTML
         ' Help file name, and with the HH_DISPLAY_TOC enumeration
