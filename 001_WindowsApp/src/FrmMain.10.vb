@@ -190,12 +190,12 @@ Partial Public Class FrmMain
 
         For Each fileName As String In Directory.GetFiles(SkinPath, "*.png")
 
-            Dim gItem As GalleryItem
+            Dim gItem As Ribbon.GalleryItem
 
-            gItem = New GalleryItem
+            gItem = New Ribbon.GalleryItem
 
             ' Image.FromFile keeps the PNG locked for as long as the image is alive.
-            Dim img As Image = Image.FromFile(fileName)
+            Dim img As Image = Image.FromFile(fileName.Replace("\", "/"))
 
             ' Each preview PNG must sit next to a .skn archive with the same base name, and that
             ' archive is what a click opens.
@@ -288,7 +288,7 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub SetActiveToolbar()
 
-        For Each gi As GalleryItem In GalleryCurrentToolbar.Gallery.Groups(0).Items
+        For Each gi As Ribbon.GalleryItem In GalleryCurrentToolbar.Gallery.Groups(0).Items
             gi.Checked = (CStr(gi.Tag) = SkinName)
         Next
 
@@ -355,7 +355,7 @@ Partial Public Class FrmMain
         Dim err As Boolean = False
         Dim img As Image
         Dim synError As Exception
-        Dim gItem As GalleryItem
+        Dim gItem As Ribbon.GalleryItem
 
         For Each file In aDir.GetFiles
 
@@ -365,14 +365,14 @@ Partial Public Class FrmMain
                 ' Reset for every file so one unreadable file does not hide the ones after it.
                 err = False
                 Try
-                    img = Image.FromFile(file.FullName)
+                    img = Image.FromFile(file.FullName.Replace("\", "/"))
                 Catch synError
                     img = Nothing
                     err = True
                 End Try
 
                 If err = False Then
-                    gItem = New GalleryItem
+                    gItem = New Ribbon.GalleryItem
                     ' The gallery shows the file in the folder itself, but the tag points to the
                     ' file of the same name under that folder's Original subfolder. For example,
                     ' Pictures\Nature\sky.jpg maps to Pictures\Nature\Original\sky.jpg. Only
@@ -423,7 +423,7 @@ Partial Public Class FrmMain
 
         ' De checked restoren van te choices.
         For Each grp As DevExpress.XtraBars.Ribbon.GalleryItemGroup In GalleryImageBack.Gallery.Groups
-            For Each gi As GalleryItem In grp.Items
+            For Each gi As Ribbon.GalleryItem In grp.Items
                 gi.Checked = False
             Next
         Next
@@ -433,6 +433,28 @@ Partial Public Class FrmMain
         Tiled = False
         Generate_Code("XML")
 
+    End Sub
+
+    Private Sub BtnImportBackground_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BtnImportBackground.ItemClick
+        ' The user's own image becomes resources\backimage, as a gallery background does.
+        OpenFileDialog.Filter = "Images (*.jpg;*.png;*.gif;*.bmp)|*.jpg;*.png;*.gif;*.bmp"
+        If OpenFileDialog.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Dim destPath As String = BookFilePath & "\resources\backimage" & Path.GetExtension(OpenFileDialog.FileName)
+        My.Computer.FileSystem.CopyFile(OpenFileDialog.FileName, destPath, True)
+        TileImage = destPath
+        Tiled = False
+        Generate_Code("XML")
+    End Sub
+
+    Private Sub BtnBackStyle_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BtnBackStyle.ItemClick
+        ' A solid background: no image, only the background colour.
+        TileImage = "none"
+        Tiled = False
+        Generate_Code("XML")
+    End Sub
+
+    Private Sub BtnRefreshBook_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BtnRefreshBook.ItemClick
+        Generate_Code("ALL")
     End Sub
 
 
@@ -485,20 +507,20 @@ Partial Public Class FrmMain
         Dim err As Boolean = False
         Dim img As Image
         Dim synError As Exception
-        Dim gItem As GalleryItem
+        Dim gItem As Ribbon.GalleryItem
 
         ' Only .jpg previews are listed, and each tag is the preview's own path.
         For Each file In aDir.GetFiles("*.jpg")
 
             Try
-                img = Image.FromFile(file.FullName)
+                img = Image.FromFile(file.FullName.Replace("\", "/"))
             Catch synError
                 img = Nothing
                 err = True
             End Try
 
             If err = False Then
-                gItem = New GalleryItem
+                gItem = New Ribbon.GalleryItem
                 gItem.Tag = file.FullName
                 gItem.Image = img
                 gItem.HoverImage = img

@@ -104,7 +104,7 @@ Partial Public Class FrmMain
             Dim myItem As New GalleryItem
             ' Every file in the folder must load as an image, because Image.FromFile raises
             ' otherwise and this method does not catch it.
-            Dim myimage As Image = Image.FromFile(fi.FullName)
+            Dim myimage As Image = Image.FromFile(fi.FullName.Replace("\", "/"))
             myItem.Tag = fi.FullName
             myItem.Image = myimage
             myItem.HoverImage = myimage
@@ -191,7 +191,7 @@ Partial Public Class FrmMain
             If Path.GetExtension(fi.Name) = ".jpg" Then
                 Dim myimage As Image
                 Try
-                    myimage = Image.FromFile(fi.FullName)
+                    myimage = Image.FromFile(fi.FullName.Replace("\", "/"))
                 Catch ex As Exception
                     myimage = Nothing
                     NoImage = True

@@ -47,8 +47,8 @@ Partial Public Class FrmMain
         Pagina(ThumbNailselectedIndex - 1, 5) = Pagina(ThumbNailselectedIndex, 5)
         Pagina(ThumbNailselectedIndex, 5) = temp5
 
-        Gallery1.Items.Item(ThumbNailselectedIndex - 2).Image = Image.FromFile(Pagina(ThumbNailselectedIndex - 1, 1))
-        Gallery1.Items.Item(ThumbNailselectedIndex - 1).Image = Image.FromFile(Pagina(ThumbNailselectedIndex, 1))
+        Gallery1.Items.Item(ThumbNailselectedIndex - 2).Image = Image.FromFile(Pagina(ThumbNailselectedIndex - 1, 1).Replace("\", "/"))
+        Gallery1.Items.Item(ThumbNailselectedIndex - 1).Image = Image.FromFile(Pagina(ThumbNailselectedIndex, 1).Replace("\", "/"))
 
         Gallery1.SelectedItem = Gallery1.Items.Item(ThumbNailselectedIndex - 2)
         Gallery1.Refresh()
@@ -94,8 +94,8 @@ Partial Public Class FrmMain
         Pagina(ThumbNailselectedIndex + 1, 5) = Pagina(ThumbNailselectedIndex, 5)
         Pagina(ThumbNailselectedIndex, 5) = temp5
 
-        Gallery1.Items.Item(ThumbNailselectedIndex - 1).Image = Image.FromFile(Pagina(ThumbNailselectedIndex, 1))
-        Gallery1.Items.Item(ThumbNailselectedIndex).Image = Image.FromFile(Pagina(ThumbNailselectedIndex + 1, 1))
+        Gallery1.Items.Item(ThumbNailselectedIndex - 1).Image = Image.FromFile(Pagina(ThumbNailselectedIndex, 1).Replace("\", "/"))
+        Gallery1.Items.Item(ThumbNailselectedIndex).Image = Image.FromFile(Pagina(ThumbNailselectedIndex + 1, 1).Replace("\", "/"))
 
         Gallery1.SelectedItem = Gallery1.Items.Item(ThumbNailselectedIndex)
         Gallery1.Refresh()
@@ -315,7 +315,7 @@ Partial Public Class FrmMain
             editSkinButton.LookAndFeel.SetSkinStyle(skinEdit.SkinName)
 
             ' Add a gallery item with the specified caption and an image.
-            Dim item As GalleryItem = New GalleryItem()
+            Dim item As New DevExpress.XtraBars.Ribbon.GalleryItem()
             Dim groupIndex As Integer = 0
             GallerySkins.Gallery.Groups(groupIndex).Items.Add(item)
             ' Normal image is 32x17 with a 2-pixel indent. The hover image is 70x36 with a 5-pixel

@@ -67,6 +67,33 @@ Partial Public Class FrmMain
         ColorPicker.Show()
 
     End Sub
+    Private Sub BtnPickIndexBackColor_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BtnPickIndexBackColor.ItemClick
+        PickerControl = BtnSelectIndexBackcolor
+        ColorPicker.Show()
+
+    End Sub
+    Private Sub BtnSelectIndexBackcolor_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnSelectIndexBackcolor.EditValueChanged
+        ' Same conversion as the button colour: eight hex digits lose the alpha byte.
+        If Len(Hex(BtnSelectIndexBackcolor.EditValue).ToString) = 8 Then IndexBackColor = Mid(Hex(BtnSelectIndexBackcolor.EditValue).ToString, 3, 6) Else IndexBackColor = Hex(BtnSelectIndexBackcolor.EditValue).ToString
+        Do While Len(IndexBackColor) < 6
+            IndexBackColor = "0" + IndexBackColor
+        Loop
+        OldIndexBackColor = IndexBackColor
+        TxtIndexBackColor.EditValue = IndexBackColor
+        Generate_Code("XML")
+    End Sub
+    Private Sub GalleryColorScheme_GalleryItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.Ribbon.GalleryItemClickEventArgs) Handles GalleryColorScheme.GalleryItemClick
+        ApplyColorScheme(Split(CStr(e.Item.Tag), ","))
+    End Sub
+    Private Sub BarButtonItem23_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem23.ItemClick
+        ApplyColorScheme(New String() {DefaultAchtergrondkleur, DefaultToolBarColor, DefaultButtonColor, DefaultVoorgrondkleur, DefaultTooltipColor})
+    End Sub
+    Private Sub ApplyColorScheme(ByVal Colors() As String)
+        ' SwapColors moves every slot one place up, so the scheme goes in one place down and
+        ' SwapColors sets the five selectors from it.
+        ColorArray = New String() {Colors(1), Colors(2), Colors(3), Colors(4), Colors(0)}
+        SwapColors()
+    End Sub
     Private Sub BtnSelectButtonColor_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnSelectButtonColor.EditValueChanged
 
         ' A bare "&h" prefix with no digits is replaced by white before any conversion runs.

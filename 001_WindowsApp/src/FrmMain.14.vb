@@ -82,7 +82,7 @@ Partial Public Class FrmMain
         Dim gi As New Elegant.Ui.GalleryItem
         ' Image.FromFile keeps the page file open while this image lives. Until then the file
         ' cannot be overwritten or deleted.
-        gi.Image = Image.FromFile(Pagina(InsertLastPage, 1))
+        gi.Image = Image.FromFile(Pagina(InsertLastPage, 1).Replace("\", "/"))
 
         Gallery1.Items.Add(gi)
 
@@ -309,7 +309,7 @@ Partial Public Class FrmMain
     Private Function PerformCapture(ByVal Bitmap2Save As String) As Bitmap
 
         ' Create a dc for the entire screen.
-        Dim hDCScreen As IntPtr = CreateDC("DISPLAY", Nothing, Nothing, Nothing)
+        Dim hDCScreen As IntPtr = CreateDC("DISPLAY", "", "", Nothing)
 
         ' Create a Graphics object from it.
         Dim GrfxDCScreen As Graphics = Graphics.FromHdc(hDCScreen)
@@ -391,7 +391,7 @@ Partial Public Class FrmMain
 
 #End Region
 
-    Private Sub ChkButton_CheckedChanged(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles ChkRightToLeft.CheckedChanged, ChkScalable.CheckedChanged, ChkZoomOnPageClick.CheckedChanged, ChkCenterSinglePage.CheckedChanged, ChkStartAutoFlip.CheckedChanged
+    Private Sub ChkButton_CheckedChanged(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles ChkRightToLeft.CheckedChanged, ChkScalable.CheckedChanged, ChkZoomOnPageClick.CheckedChanged, ChkCenterSinglePage.CheckedChanged, ChkStartAutoFlip.CheckedChanged, ChkEmboss.CheckedChanged, ChkGlossyPages.CheckedChanged, ChkHardCover.CheckedChanged, ChkHideLogo.CheckedChanged
         ' The preview tab keeps its visibility: if it was hidden before Generate_Code, it is
         ' hidden again afterwards.
         If XtraTabFlash.PageVisible = False Then
@@ -589,6 +589,31 @@ Partial Public Class FrmMain
         ' the bar item holds the new value before Generate_Code runs.
         ChkRepeatAutoflip.EditValue = checkedit.EditValue
         ' Update the page.
+        Generate_Code("XML")
+    End Sub
+
+    Private Sub Rep_ChkToolbarTooltips_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Rep_ChkToolbarTooltips.EditValueChanged
+        ChkToolbarTooltips.EditValue = CType(sender, CheckEdit).EditValue
+        Generate_Code("XML")
+    End Sub
+
+    Private Sub SliderToolbarAlpha_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SliderToolbarAlpha.EditValueChanged
+        ToolBarAlpha = CInt(SliderToolbarAlpha.EditValue)
+        Generate_Code("XML")
+    End Sub
+
+    Private Sub BtnSoundEnable_CheckedChanged(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BtnSoundEnable.CheckedChanged
+        ' The caption names what a click does next, as OpenBook sets it.
+        SoundEnabled = Not SoundEnabled
+        If SoundEnabled = False Then
+            BtnSoundEnable.Caption = "On"
+            BtnSoundEnable.ImageIndex = 36
+            BtnSoundEnable.LargeImageIndex = 39
+        Else
+            BtnSoundEnable.Caption = "Off"
+            BtnSoundEnable.ImageIndex = 35
+            BtnSoundEnable.LargeImageIndex = 38
+        End If
         Generate_Code("XML")
     End Sub
     Private Sub Rep_TxtMaxZoomLevel_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -428,7 +428,7 @@ Partial Public Class FrmMain
         Dim myGalleryItem1 As New Elegant.Ui.GalleryItem()
         ' Image.FromFile keeps the file open for as long as the image exists, so the page file
         ' stays locked while it is in the gallery.
-        myGalleryItem1.Image = Image.FromFile(Pagina(a, 1))
+        myGalleryItem1.Image = Image.FromFile(Pagina(a, 1).Replace("\", "/"))
         Gallery1.Items.Add(myGalleryItem1)
         ' This fills in defaults for the page's label and tear-off columns once it has been added.
         Cleanup_pagina_array(a)

@@ -215,6 +215,25 @@ Partial Public Class FrmMain
         Converting = False
         watcher.EnableRaisingEvents = False
     End Sub
+    Private Sub Converter_Timer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Converter_Timer.Tick
+        ConverterProgressBar.EditValue = ConverterCounter
+        If Converting = True Then Exit Sub
+        ' The converter has ended: saving and importing come back.
+        Converter_Timer.Enabled = False
+        BtnSave.Enabled = True
+        BtnSaveBook.Enabled = True
+        BtnSaveBookAs.Enabled = True
+        btnSaveasTemplate.Enabled = True
+        BarButtonItem11.Enabled = True
+        BtnImportPDF.Enabled = True
+        BtnImportImage.Enabled = True
+        BtnPreview.Enabled = True
+        ConverterProgressBar.EditValue = RepositoryItemProgressBar1.Maximum
+    End Sub
+    Private Sub ConverterProgressBar_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ConverterProgressBar.EditValueChanged
+        ' The watcher sets the page images off the UI thread; repaint them here.
+        Gallery1.Refresh()
+    End Sub
     ''' <summary>
     ''' Shows each finished page in the gallery as soon as the converter writes it.
     ''' </summary>
@@ -222,7 +241,7 @@ Partial Public Class FrmMain
         Dim ConverterCounterCopy As Integer
         Dim fileD As IO.FileInfo = My.Computer.FileSystem.GetFileInfo(e.FullPath)
         Dim filepath As String = fileD.DirectoryName
-        If e.ChangeType = IO.WatcherChangeTypes.Created And filepath = BookFilePath & PageDir Then
+        If e.ChangeType = IO.WatcherChangeTypes.Created And filepath.Replace("\", "/") = (BookFilePath & PageDir).Replace("\", "/") Then
             ' Files ending in "tmp.jpg" are the converter's work files; for those, the three
             ' characters starting 7 from the end read "tmp".
             If Mid(fileD.FullName, Len(fileD.FullName) - 6, 3) <> "tmp" Then
@@ -238,7 +257,7 @@ Partial Public Class FrmMain
                     Try
                         If My.Computer.FileSystem.FileExists(Pagina(ConverterCounterCopy, 1)) Then
                             Application.DoEvents()
-                            Gallery1.Items((ConverterCounterCopy - 1)).image = System.Drawing.Image.FromFile(Pagina(ConverterCounterCopy, 1))
+                            Gallery1.Items((ConverterCounterCopy - 1)).image = System.Drawing.Image.FromFile(Pagina(ConverterCounterCopy, 1).Replace("\", "/"))
                             IsOk = True
                         End If
                     Catch

@@ -86,6 +86,10 @@ Partial Class FrmMain
         Me.BtnImportPDF = New DevExpress.XtraBars.BarButtonItem
         Me.BtnImportImage = New DevExpress.XtraBars.BarButtonItem
         Me.BtnPreview = New DevExpress.XtraBars.BarButtonItem
+        Me.BtnRefreshBook = New DevExpress.XtraBars.BarButtonItem
+        Me.BtnImportBackground = New DevExpress.XtraBars.BarButtonItem
+        Me.BtnBackStyle = New DevExpress.XtraBars.BarButtonItem
+        Me.BarButtonItem23 = New DevExpress.XtraBars.BarButtonItem
         Me.btnUploadBook = New DevExpress.XtraBars.BarButtonItem
         Me.BarButtonItem11 = New DevExpress.XtraBars.BarButtonItem
         Me.btnSaveasTemplate = New DevExpress.XtraBars.BarButtonItem
@@ -943,6 +947,7 @@ Partial Class FrmMain
         Me.LogoPositions.Gallery.Groups(0).Items.Add(New DevExpress.XtraBars.Ribbon.GalleryItem With {.Caption = "Bottom left", .Image = Global.WindowsApp.My.Resources.Resources.Logo_pos_BL, .Tag = "BL"})
         Me.LogoPositions.Gallery.Groups(0).Items.Add(New DevExpress.XtraBars.Ribbon.GalleryItem With {.Caption = "Bottom center", .Image = Global.WindowsApp.My.Resources.Resources.Logo_pos_BC, .Tag = "BC"})
         Me.LogoPositions.Gallery.Groups(0).Items.Add(New DevExpress.XtraBars.Ribbon.GalleryItem With {.Caption = "Bottom right", .Image = Global.WindowsApp.My.Resources.Resources.Logo_pos_BR, .Tag = "BR"})
+        Me.LogoPositions.Gallery.ColumnCount = 3
         Me.LogoPositions.Name = "LogoPositions"
         Me.LogoPositions.Ribbon = Me.RibbonControl
         '
@@ -960,25 +965,27 @@ Partial Class FrmMain
         '
         'GalleryCurrentToolbar.Gallery
         '
+        Me.GalleryCurrentToolbar.Gallery.ColumnCount = 2
         Me.GalleryCurrentToolbar.Gallery.Groups.Add(New DevExpress.XtraBars.Ribbon.GalleryItemGroup)
         '
         'RGBiFont.Gallery
         '
+        Me.RGBiFont.Gallery.ColumnCount = 3
         Me.RGBiFont.Gallery.Groups.Add(New DevExpress.XtraBars.Ribbon.GalleryItemGroup)
         '
         'GalleryZoomBoxPosition.Gallery
         '
         Me.GalleryZoomBoxPosition.Gallery.ColumnCount = 3
         Me.GalleryZoomBoxPosition.Gallery.Groups.Add(New DevExpress.XtraBars.Ribbon.GalleryItemGroup)
-        Me.GalleryZoomBoxPosition.Gallery.Groups(0).Items.Add(New DevExpress.XtraBars.Ribbon.GalleryItem With {.Hint = "Top left", .Tag = 1})
-        Me.GalleryZoomBoxPosition.Gallery.Groups(0).Items.Add(New DevExpress.XtraBars.Ribbon.GalleryItem With {.Hint = "Top center", .Tag = 2})
-        Me.GalleryZoomBoxPosition.Gallery.Groups(0).Items.Add(New DevExpress.XtraBars.Ribbon.GalleryItem With {.Hint = "Top right", .Tag = 3})
-        Me.GalleryZoomBoxPosition.Gallery.Groups(0).Items.Add(New DevExpress.XtraBars.Ribbon.GalleryItem With {.Hint = "Middle left", .Tag = 4})
-        Me.GalleryZoomBoxPosition.Gallery.Groups(0).Items.Add(New DevExpress.XtraBars.Ribbon.GalleryItem With {.Hint = "Middle center", .Tag = 5})
-        Me.GalleryZoomBoxPosition.Gallery.Groups(0).Items.Add(New DevExpress.XtraBars.Ribbon.GalleryItem With {.Hint = "Middle right", .Tag = 6})
-        Me.GalleryZoomBoxPosition.Gallery.Groups(0).Items.Add(New DevExpress.XtraBars.Ribbon.GalleryItem With {.Hint = "Bottom left", .Tag = 7})
-        Me.GalleryZoomBoxPosition.Gallery.Groups(0).Items.Add(New DevExpress.XtraBars.Ribbon.GalleryItem With {.Hint = "Bottom center", .Tag = 8})
-        Me.GalleryZoomBoxPosition.Gallery.Groups(0).Items.Add(New DevExpress.XtraBars.Ribbon.GalleryItem With {.Hint = "Bottom right", .Tag = 9})
+        Me.GalleryZoomBoxPosition.Gallery.Groups(0).Items.Add(New DevExpress.XtraBars.Ribbon.GalleryItem With {.Caption = "Top left", .Tag = 1})
+        Me.GalleryZoomBoxPosition.Gallery.Groups(0).Items.Add(New DevExpress.XtraBars.Ribbon.GalleryItem With {.Caption = "Top center", .Tag = 2})
+        Me.GalleryZoomBoxPosition.Gallery.Groups(0).Items.Add(New DevExpress.XtraBars.Ribbon.GalleryItem With {.Caption = "Top right", .Tag = 3})
+        Me.GalleryZoomBoxPosition.Gallery.Groups(0).Items.Add(New DevExpress.XtraBars.Ribbon.GalleryItem With {.Caption = "Middle left", .Tag = 4})
+        Me.GalleryZoomBoxPosition.Gallery.Groups(0).Items.Add(New DevExpress.XtraBars.Ribbon.GalleryItem With {.Caption = "Middle center", .Tag = 5})
+        Me.GalleryZoomBoxPosition.Gallery.Groups(0).Items.Add(New DevExpress.XtraBars.Ribbon.GalleryItem With {.Caption = "Middle right", .Tag = 6})
+        Me.GalleryZoomBoxPosition.Gallery.Groups(0).Items.Add(New DevExpress.XtraBars.Ribbon.GalleryItem With {.Caption = "Bottom left", .Tag = 7})
+        Me.GalleryZoomBoxPosition.Gallery.Groups(0).Items.Add(New DevExpress.XtraBars.Ribbon.GalleryItem With {.Caption = "Bottom center", .Tag = 8})
+        Me.GalleryZoomBoxPosition.Gallery.Groups(0).Items.Add(New DevExpress.XtraBars.Ribbon.GalleryItem With {.Caption = "Bottom right", .Tag = 9})
         '
         'Repository items
         '
@@ -986,26 +993,32 @@ Partial Class FrmMain
         Me.RepositoryItemTextEdit4.Name = "RepositoryItemTextEdit4"
         Me.RepositoryItemBackcolor.AutoHeight = False
         Me.RepositoryItemBackcolor.Name = "RepositoryItemBackcolor"
+        Me.RepositoryItemBackcolor.StoreColorAsInteger = True
         Me.RepositoryTxtBackColor.AutoHeight = False
         Me.RepositoryTxtBackColor.Name = "RepositoryTxtBackColor"
         Me.RepositoryItemForeColor.AutoHeight = False
         Me.RepositoryItemForeColor.Name = "RepositoryItemForeColor"
+        Me.RepositoryItemForeColor.StoreColorAsInteger = True
         Me.RepositoryItemTxtForeColor.AutoHeight = False
         Me.RepositoryItemTxtForeColor.Name = "RepositoryItemTxtForeColor"
         Me.RepositoryItemColorEdit4.AutoHeight = False
         Me.RepositoryItemColorEdit4.Name = "RepositoryItemColorEdit4"
+        Me.RepositoryItemColorEdit4.StoreColorAsInteger = True
         Me.RepositoryItemTxtButtonColor.AutoHeight = False
         Me.RepositoryItemTxtButtonColor.Name = "RepositoryItemTxtButtonColor"
         Me.RepositoryItemToolbarBackColor.AutoHeight = False
         Me.RepositoryItemToolbarBackColor.Name = "RepositoryItemToolbarBackColor"
+        Me.RepositoryItemToolbarBackColor.StoreColorAsInteger = True
         Me.RepositoryItemTxtToolbarBackColor.AutoHeight = False
         Me.RepositoryItemTxtToolbarBackColor.Name = "RepositoryItemTxtToolbarBackColor"
         Me.RepositoryItemColorEdit5.AutoHeight = False
         Me.RepositoryItemColorEdit5.Name = "RepositoryItemColorEdit5"
+        Me.RepositoryItemColorEdit5.StoreColorAsInteger = True
         Me.RepositoryItemTxtTooltipColor.AutoHeight = False
         Me.RepositoryItemTxtTooltipColor.Name = "RepositoryItemTxtTooltipColor"
         Me.RepositoryItemColorEdit6.AutoHeight = False
         Me.RepositoryItemColorEdit6.Name = "RepositoryItemColorEdit6"
+        Me.RepositoryItemColorEdit6.StoreColorAsInteger = True
         Me.RepositoryItemTextEdit6.AutoHeight = False
         Me.RepositoryItemTextEdit6.Name = "RepositoryItemTextEdit6"
         Me.RepositoryItemLogoX.AutoHeight = False
@@ -1094,6 +1107,9 @@ Partial Class FrmMain
         'RibbonGroupPreview
         '
         Me.RibbonGroupPreview.ItemLinks.Add(Me.BtnPreview)
+        Me.RibbonGroupPreview.ItemLinks.Add(Me.BtnRefreshBook)
+        Me.BtnRefreshBook.Caption = "Refresh"
+        Me.BtnRefreshBook.Name = "BtnRefreshBook"
         Me.RibbonGroupPreview.Name = "RibbonGroupPreview"
         Me.RibbonGroupPreview.ShowCaptionButton = False
         Me.RibbonGroupPreview.Text = "Preview"
@@ -1223,6 +1239,9 @@ Partial Class FrmMain
         Me.RibbonPageGroup28.ItemLinks.Add(Me.BtnSwapColors)
         Me.RibbonPageGroup28.ItemLinks.Add(Me.BtnColorScheme)
         Me.RibbonPageGroup28.ItemLinks.Add(Me.BtnSaveColorScheme)
+        Me.RibbonPageGroup28.ItemLinks.Add(Me.BarButtonItem23)
+        Me.BarButtonItem23.Caption = "Default colors"
+        Me.BarButtonItem23.Name = "BarButtonItem23"
         Me.RibbonPageGroup28.Name = "RibbonPageGroup28"
         Me.RibbonPageGroup28.ShowCaptionButton = False
         Me.RibbonPageGroup28.Text = "Color scheme"
@@ -1238,6 +1257,12 @@ Partial Class FrmMain
         Me.RibbonPageTiledBack.ItemLinks.Add(Me.BtnCheckTiledBack)
         Me.RibbonPageTiledBack.ItemLinks.Add(Me.BtnCheckImageBack)
         Me.RibbonPageTiledBack.ItemLinks.Add(Me.BtnCheckAnimatedBack)
+        Me.RibbonPageTiledBack.ItemLinks.Add(Me.BtnImportBackground)
+        Me.RibbonPageTiledBack.ItemLinks.Add(Me.BtnBackStyle)
+        Me.BtnImportBackground.Caption = "Own image"
+        Me.BtnImportBackground.Name = "BtnImportBackground"
+        Me.BtnBackStyle.Caption = "Solid color"
+        Me.BtnBackStyle.Name = "BtnBackStyle"
         Me.RibbonPageTiledBack.Name = "RibbonPageTiledBack"
         Me.RibbonPageTiledBack.ShowCaptionButton = False
         Me.RibbonPageTiledBack.Text = "Background image"

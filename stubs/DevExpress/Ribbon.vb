@@ -240,7 +240,7 @@ Namespace DevExpress.XtraBars.Ribbon
         Private _initCount As Integer
         Private ReadOnly _tabRects As New List(Of KeyValuePair(Of RibbonPage, Rectangle))
         Private ReadOnly _layoutHandler As EventHandler = AddressOf OnLayoutChanged
-        Private ReadOnly _styleHandler As EventHandler = AddressOf OnStyleChanged
+        Private ReadOnly _styleHandler As EventHandler = AddressOf OnSkinChanged
 
         Public Event SelectedPageChanged As EventHandler
 
@@ -320,7 +320,7 @@ Namespace DevExpress.XtraBars.Ribbon
             End If
         End Sub
 
-        Private Sub OnStyleChanged(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnSkinChanged(ByVal sender As Object, ByVal e As EventArgs)
             ApplySkin()
             _builtLayout = Nothing
             OnLayoutChanged(Me, EventArgs.Empty)
@@ -666,6 +666,7 @@ Namespace DevExpress.XtraBars.Ribbon
 
         Private Sub Rebuild()
             _rebuildPending = False
+            If IsDisposed Then Return
             Dim old As New List(Of Control)
             For Each c As Control In Controls
                 old.Add(c)
@@ -738,7 +739,10 @@ Namespace DevExpress.XtraBars.Ribbon
                     c.Size = New Size(160, Math.Max(28, If(c.Height > 40, 40, c.Height)))
                     ' The menu closes after the item's click has run (a drop-down item keeps its menu).
                     Dim b As BarButtonItem = TryCast(l.Item, BarButtonItem)
-                    If b Is Nothing OrElse Not b.HasDropDown Then AddHandler c.Click, Sub() owner.BeginInvoke(New MethodInvoker(AddressOf HidePopup))
+                    If b Is Nothing OrElse Not b.HasDropDown Then AddHandler c.Click, Sub()
+                                                                                              If _window IsNot Nothing Then _window.Hide()
+                                                                                              owner.BeginInvoke(New MethodInvoker(AddressOf HidePopup))
+                                                                                          End Sub
                 End If
                 left.Controls.Add(c)
                 h += c.Height + 2
