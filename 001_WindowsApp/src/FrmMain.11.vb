@@ -421,6 +421,8 @@ Partial Public Class FrmMain
 
         Dim proc As New Process
         proc.StartInfo.FileName = "http://www.toolbar-downloads.example/?ID=downloads"
+        ' Mono hands no URL to the desktop's opener (mono/mono#19836); xdg-open is started instead.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then proc.StartInfo.Arguments = """" & proc.StartInfo.FileName & """" : proc.StartInfo.FileName = "xdg-open"
         proc.StartInfo.Verb = "Open"
         proc.StartInfo.WindowStyle = ProcessWindowStyle.Normal
         proc.Start()

@@ -251,8 +251,8 @@ Partial Public Class FrmMain
     Private Sub BtnLanguage_CheckedChanged(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BtnLanguage.CheckedChanged
 
         ' The tag holds the language name. The file is that name plus ".xml" in LanguagePath.
-        ' Items with an empty tag do nothing.
-        If sender.tag <> "" Then
+        ' Items with an empty tag do nothing, nor does the item the radio group unchecks.
+        If sender.tag <> "" And sender.Checked Then
             TooltipLanguage = sender.tag
             TooltipLanguageFile = sender.tag & ".xml"
 
@@ -439,7 +439,7 @@ Partial Public Class FrmMain
         Dim ImportPath As String = My.Settings.SelectedPathImages
         Dim openFileDialog1 As New OpenFileDialog()
 
-        openFileDialog1.Filter = "Image Files(*.jpg;*.gif;*;*.png;*.bmp;*.tiff)|*.JPG;*.GIF;*.PNG;*.BMP;*.TIFF"
+        openFileDialog1.Filter = "Image Files(*.jpg;*.gif;*;*.png;*.bmp;*.tiff)|*.JPG;*.GIF;*.PNG;*.BMP;*.TIFF;*.jpg;*.gif;*.png;*.bmp;*.tiff"
         openFileDialog1.Multiselect = True
         openFileDialog1.InitialDirectory = ImportPath
         Cursor = Cursors.WaitCursor
@@ -533,7 +533,7 @@ Partial Public Class FrmMain
 
         ' The placeholder page image and swf are written only when they are not already in the
         ' page folder.
-        If Not My.Computer.FileSystem.FileExists(BookFilePath + PageDir + "\waitpage.jpg") Then image.Save(BookFilePath + PageDir + "\waitpage.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+        If Not My.Computer.FileSystem.FileExists(BookFilePath + PageDir + "\waitpage.jpg") Then image.Save((BookFilePath + PageDir + "\waitpage.jpg").Replace("\", "/"), System.Drawing.Imaging.ImageFormat.Jpeg)
 
         If Not My.Computer.FileSystem.FileExists(BookFilePath + PageDir + "\waitpage.swf") Then FileSystem.FileCopy(Application.StartupPath + "\attributes\waitpage.swf", BookFilePath + PageDir + "\waitpage.swf")
 
@@ -564,7 +564,7 @@ Partial Public Class FrmMain
         WijzigAchtergrondKLeur("&h" + Achtergrondkleur)
 
         ' Add event handlers.
-        watcher.Path = BookFilePath + "\pages"
+        watcher.Path = (BookFilePath + "\pages").Replace("\", "/")
         ' Only jpg files created or deleted in the pages folder raise OnChanged.
         watcher.NotifyFilter = (IO.NotifyFilters.LastAccess Or IO.NotifyFilters.LastWrite Or IO.NotifyFilters.FileName Or IO.NotifyFilters.DirectoryName)
         ' Only watch jpg files.
@@ -597,7 +597,7 @@ Partial Public Class FrmMain
         Dim Bitmap As New System.Drawing.Bitmap(JpgPageWidth, JpgPageHeight)
         Dim g As Drawing.Graphics = Drawing.Graphics.FromImage(Bitmap)
         g.Clear(Drawing.Color.White)
-        Bitmap.Save(BookFilePath + PageDir + "\blancpage.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+        Bitmap.Save((BookFilePath + PageDir + "\blancpage.jpg").Replace("\", "/"), System.Drawing.Imaging.ImageFormat.Jpeg)
 
         ' The blank entry sits just past LastPage and is not counted in it.
         Dim Index As Integer = LastPage + 1
@@ -652,7 +652,7 @@ Partial Public Class FrmMain
                     g.DrawImage(Bitmap, Copyrectangle3, Copyrectangle, GraphicsUnit.Pixel)
                 End If
             End Using
-            A1Bitmap1.Save(Paginafile, ImageFormat.Jpeg)
+            A1Bitmap1.Save(Paginafile.Replace("\", "/"), ImageFormat.Jpeg)
             A1Bitmap1 = Nothing
 
             AddImagePage(Paginafile)
@@ -674,7 +674,7 @@ Partial Public Class FrmMain
                 End If
             End Using
             Paginafile = ZoomPath & "\page" & Format(LastUsedPageNumber, "0000") & ".jpg"
-            A1Bitmap.Save(Paginafile, image_type)
+            A1Bitmap.Save(Paginafile.Replace("\", "/"), image_type)
             A1Bitmap = Nothing
 
             AddImagePage(Paginafile)

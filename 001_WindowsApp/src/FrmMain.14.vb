@@ -356,7 +356,7 @@ Partial Public Class FrmMain
         ' The thumbnail is always 192x144, so a preview with another aspect ratio is stretched.
         ' The thumbnail is what gets returned, not the full capture.
         ScreenCaptureBitmap = New Bitmap(ScreenCaptureBitmap, 192, 144)
-        ScreenCaptureBitmap.Save(Bitmap2Save + ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+        ScreenCaptureBitmap.Save((Bitmap2Save + ".jpg").Replace("\", "/"), System.Drawing.Imaging.ImageFormat.Jpeg)
         Return ScreenCaptureBitmap
     End Function
 
@@ -616,7 +616,7 @@ Partial Public Class FrmMain
         End If
         Generate_Code("XML")
     End Sub
-    Private Sub Rep_TxtMaxZoomLevel_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Rep_TxtMaxZoomLevel_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RepositoryItemTrackBar3.EditValueChanged
         Dim textedit As DevExpress.XtraEditors.BaseEdit = CType(sender, BaseEdit)
         TxtMaxZoomLevel.EditValue = textedit.EditValue
         Generate_Code("XML")

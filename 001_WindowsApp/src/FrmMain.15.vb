@@ -24,9 +24,10 @@ Partial Public Class FrmMain
             'Verify if the path already exist
             For Each ctrl As AppMenuFileLabel In container.Controls
                 ' Matching an existing path drops that entry so the book is re-added as the
-                ' newest. Exit For is needed because disposing the label changes the collection
+                ' newest, keeping its pin. Exit For is needed because disposing the label changes the collection
                 ' being looped over.
                 If ctrl.Tag.Equals(filePath) Then
+                    check = check Or ctrl.Checked
                     Me.Remove(filePath)
                     RemoveHandler ctrl.LabelClick, AddressOf OnLabelClick
                     ctrl.Dispose()

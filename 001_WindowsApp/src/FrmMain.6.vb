@@ -105,7 +105,7 @@ Partial Public Class FrmMain
       ' used.
       If BookRootPath = Nothing Then
 
-         BookRootPath = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\webbooks"
+         BookRootPath = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Webbooks"
          Try
             Directory.CreateDirectory(BookRootPath)
          Catch ex As Exception
@@ -386,6 +386,7 @@ Partial Public Class FrmMain
 
       LastPage = 0
       LastUsedPageNumber = 0
+      NumberOfDeletedPages = 0
 
       ' Bookhaschanges is cleared after code generation, so a freshly created book is not reported
       ' as changed.

@@ -339,7 +339,7 @@ Partial Public Class FrmMain
                         Dim bmp As New System.Drawing.Bitmap(JpgPageWidth, JpgPageHeight)
                         Dim g As Graphics = System.Drawing.Graphics.FromImage(bmp)
                         g.Clear(Color.White)
-                        bmp.Save(BookFilePath & PageDir & "\blancpage.jpg", ImageFormat.Jpeg)
+                        bmp.Save((BookFilePath & PageDir & "\blancpage.jpg").Replace("\", "/"), ImageFormat.Jpeg)
 
 
                     End If
@@ -393,9 +393,8 @@ Partial Public Class FrmMain
     End Sub
     Private Sub BtnPickLogo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPickLogo.ItemClick
         Dim openFD As New OpenFileDialog()
-        ' The dialog lists only these extensions. Matching is not case-sensitive, so lowercase
-        ' names are also shown.
-        openFD.Filter = "Image Files(*.jpg;*.gif;*;*.png;*.bmp;*.tiff)|" & "*.JPG;*.GIF;*.PNG;*.BMP;*.TIFF"
+        ' The dialog lists only these extensions, in both cases (Mono matches them case-sensitively).
+        openFD.Filter = "Image Files(*.jpg;*.gif;*;*.png;*.bmp;*.tiff)|" & "*.JPG;*.GIF;*.PNG;*.BMP;*.TIFF;*.jpg;*.gif;*.png;*.bmp;*.tiff"
         openFD.InitialDirectory = My.Settings.DefaultLogoDir
         If openFD.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' The folder is saved so the next logo pick opens in the same place.

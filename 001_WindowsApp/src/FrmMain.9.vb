@@ -152,7 +152,7 @@ Partial Public Class FrmMain
         Converting = True
         Dim myProcess As New Process()
         myProcess.EnableRaisingEvents = True
-        myProcess.StartInfo.FileName = Application.StartupPath & "\wbbpageconverter.exe"
+        myProcess.StartInfo.FileName = (Application.StartupPath & "\wbbpageconverter.exe").Replace("\", "/")
         myProcess.StartInfo.Verb = "Open"
         myProcess.StartInfo.WindowStyle = ProcessWindowStyle.Normal
         myProcess.StartInfo.WorkingDirectory = DataPath
@@ -229,6 +229,8 @@ Partial Public Class FrmMain
         BtnImportImage.Enabled = True
         BtnPreview.Enabled = True
         ConverterProgressBar.EditValue = RepositoryItemProgressBar1.Maximum
+        ' The watcher has put the real pages in place of the wait pages: the XML lists them now.
+        Generate_Code("XML")
     End Sub
     Private Sub ConverterProgressBar_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ConverterProgressBar.EditValueChanged
         ' The watcher sets the page images off the UI thread; repaint them here.
@@ -483,6 +485,8 @@ Partial Public Class FrmMain
         Dim newProcess As New Process()
         ' BookFilePath ends in a separator. The shell opens the page with the default browser.
         newProcess.StartInfo.FileName = BookFilePath & "index.html"
+        ' Mono hands no document to the desktop's opener (mono/mono#19836); xdg-open is started instead.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then newProcess.StartInfo.Arguments = """" & newProcess.StartInfo.FileName.Replace("\", "/") & """" : newProcess.StartInfo.FileName = "xdg-open"
         newProcess.StartInfo.Verb = "Open"
         newProcess.StartInfo.WindowStyle = ProcessWindowStyle.Normal
         newProcess.Start()

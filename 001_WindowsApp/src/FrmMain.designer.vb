@@ -784,6 +784,7 @@ Partial Class FrmMain
         Me.ChkZoomOnPageClick.Name = "ChkZoomOnPageClick"
         Me.ChkZoomPanButtons.Caption = "Pan buttons"
         Me.ChkZoomPanButtons.Edit = Me.Rep_ChkZoomPanButtons
+        Me.ChkZoomPanButtons.EditValue = True
         Me.ChkZoomPanButtons.Id = 88
         Me.ChkZoomPanButtons.Name = "ChkZoomPanButtons"
         Me.TxtControlBoxMargin.Caption = "Margin"

@@ -42,7 +42,7 @@ Public Class FrmNewBook
     Private Sub BtnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnCancel.Click
 
         ClickedCancel = True
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
 
     End Sub
 
@@ -135,7 +135,7 @@ Public Class FrmNewBook
         FrmMain.btnSaveasTemplate.Enabled = True
         Bookhaschanges = False
 
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
 
     End Sub
 

@@ -14,7 +14,7 @@ Public Class frmSaveMessage
         Else
             Savetimer.Stop()
             Savetimer.Enabled = False
-            Me.Dispose()
+            Me.Close() : Me.Dispose()
         End If
 
     End Sub

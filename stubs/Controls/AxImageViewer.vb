@@ -185,7 +185,12 @@ Namespace AxSCRIBBLELib
                     Using flat As New Bitmap(b.Width, b.Height, PixelFormat.Format24bppRgb), g As Graphics = Graphics.FromImage(flat)
                         g.Clear(Color.White)
                         g.DrawImage(b, 0, 0, b.Width, b.Height)
-                        flat.Save(sPath, enc, prm)
+                        ' Written in one go: the main window's page watcher loads each new page as
+                        ' soon as it appears, and no file lock stops it reading a half-written one.
+                        Using ms As New MemoryStream()
+                            flat.Save(ms, enc, prm)
+                            File.WriteAllBytes(sPath, ms.ToArray())
+                        End Using
                     End Using
                 Case "png"
                     b.Save(sPath, ImageFormat.Png)

@@ -128,7 +128,9 @@ Namespace Elegant.Ui
         End Property
 
         Friend Sub ItemsChanged()
-            If selItem IsNot Nothing AndAlso Not Items.Contains(selItem) Then SelectedItem = Nothing
+            ' A removed selection is dropped without SelectedItemChanged: the page delete reads its
+            ' selected index after clearing the items.
+            If selItem IsNot Nothing AndAlso Not Items.Contains(selItem) Then selItem = Nothing
             AutoScrollMinSize = New Size(0, Rows() * (iItemHeight + Spacing) + Spacing)
             Invalidate()
         End Sub
