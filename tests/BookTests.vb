@@ -42,25 +42,29 @@ Public Class BookTests
 
     ' Job 2, harmless mistakes: an empty name and the open book's name are refused with a message;
     ' the dialog stays open and no book is made.
-    <Theory, InlineData(""), InlineData("openbook")>
+    <Theory, InlineData(""), InlineData(Nothing)>
     Sub NewBookRefusesEmptyOrOpenName(ByVal name As String)
-        Dim dir As String = App.NewBook("openbook")
+        Dim dir As String = App.NewBook("open" & Guid.NewGuid().ToString("N").Substring(0, 6))
+        If name Is Nothing Then name = BookName
         Dim root As String = Path.GetDirectoryName(dir)
         File.Delete(dir & ".wbb")
         Dim stayed As Boolean
+        ' OK is clicked after the answer returns, so the next answer can reach its message box.
         App.Answer(New Action(Of Form)(Sub(f)
                                            Dim nb As FrmNewBook = CType(f, FrmNewBook)
                                            nb.txtfilepath.Text = root
                                            nb.txtfilename.Text = name
-                                           nb.BtnSaveOptions.PerformClick()
-                                           stayed = nb.Visible
-                                           If stayed Then nb.BtnCancel.PerformClick()
-                                       End Sub), "OK")
+                                           nb.BeginInvoke(New Action(AddressOf nb.BtnSaveOptions.PerformClick))
+                                       End Sub), "OK",
+                   New Action(Of Form)(Sub(f)
+                                           stayed = TypeOf f Is FrmNewBook
+                                           CType(f, FrmNewBook).BtnCancel.PerformClick()
+                                       End Sub))
         App.Click(App.Main().BtnNewBook)
         Assert.True(stayed)
         Assert.Equal(0, CType(GetType(App).GetField("Answers", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), Queue(Of Object)).Count)
-        Assert.Equal(New String() {"openbook"}, Directory.GetFileSystemEntries(root).Select(AddressOf Path.GetFileName).ToArray())
-        Assert.Equal("openbook", BookName)
+        Assert.Equal(New String() {Path.GetFileName(dir)}, Directory.GetFileSystemEntries(root).Select(AddressOf Path.GetFileName).ToArray())
+        Assert.Equal(Path.GetFileName(dir), BookName)
     End Sub
 
     ' Job 3: a PDF's pages show as wait pages, the converter's pages replace them as they come, and
@@ -169,6 +173,8 @@ Public Class BookTests
     <Fact>
     Sub XmlAddsBlankPageForOddCount()
         Dim dir As String = App.NewBook("blankbook")
+        ' The XML is written while the preview tab shows, as after any change.
+        App.Main().XtraTabControl.SelectedTabPage = App.Main().XtraTabFlash
         For i As Integer = 1 To 3
             Pagina(i, 1) = dir & "\pages\page000" & i & ".jpg" : Pagina(i, 5) = "jpg"
         Next

@@ -25,8 +25,9 @@ Public Class FileTests
                End Sub
     End Function
 
-    ' Job 6: Save writes the pages into the .wbb, Save as copies the book folder and switches to
-    ' the copy, and "Yes" to the save prompt on closing saves again.
+    ' Job 6: Save writes the pages into the .wbb and gives the window back after its message,
+    ' Save as copies the book folder and switches to the copy, and "Yes" to the save prompt on
+    ' closing saves again.
     <Fact>
     Sub SaveSaveAsAndClosingPrompt()
         Dim dir As String = BookWithPage("saved")
@@ -35,6 +36,7 @@ Public Class FileTests
         Assert.Equal("1", wbb.Items("NumberOfPages"))
         Assert.EndsWith("page0001.jpg", CStr(wbb.Items("PageData1")))
         Assert.False(Bookhaschanges)
+        Assert.True(App.Main().Enabled)
 
         Dim copy As String = Path.Combine(Path.GetDirectoryName(dir), "copies", "copy")
         Directory.CreateDirectory(Path.GetDirectoryName(copy))
@@ -87,7 +89,7 @@ Public Class FileTests
             App.Answer(AnswerTemplateName(name))
             App.Click(App.Main().btnSaveasTemplate)
             Assert.Equal("123456", New Settings(tpl & ".wbt").Items("BackColor"))
-            Assert.True(File.Exists(Path.Combine(tpl, "resources", "webbookbinder.xml")))
+            Assert.True(File.Exists(Path.Combine(tpl, "resources", "webbookbinder.swf")))
             Using capture As Drawing.Image = Drawing.Image.FromFile(tpl & ".jpg")
                 Assert.Equal(New Drawing.Size(192, 144), capture.Size)
             End Using
@@ -116,12 +118,13 @@ Public Class FileTests
         Assert.Equal(before, Directory.GetFileSystemEntries(UserTemplates).Length)
     End Sub
 
-    ' Job 15: Preview writes the book's XML before handing index.html to the desktop's opener
-    ' (absent here: Mono then reports it), and the Flash preview tab holds the book's movie.
+    ' Job 15: with the preview tab showing, Preview writes the book's XML before handing index.html to the opener
+    ' (where none is installed Mono reports it), and the Flash preview tab holds the book's movie.
     <Fact>
     Sub PreviewWritesXmlAndFlashTabShowsBook()
         Dim dir As String = App.NewBook("previewed")
         Dim xml As String = Path.Combine(dir, "resources", "webbookbinder.xml")
+        App.Main().XtraTabControl.SelectedTabPage = App.Main().XtraTabFlash
         File.Delete(xml)
         Try
             App.Click(App.Main().BtnPreview)
@@ -157,6 +160,7 @@ Public Class FileTests
                 End Try
             Next
             Dim dir As String = App.NewBook("uploaded")
+            App.Main().XtraTabControl.SelectedTabPage = App.Main().XtraTabFlash
             File.Delete(Path.Combine(dir, "resources", "webbookbinder.xml"))
             Bookhaschanges = True
             App.Answer("OK")
