@@ -8,6 +8,7 @@ Imports System.Reflection
 Module App
     Private ReadOnly Answers As New Queue(Of Object)
     Private WithEvents Driver As New Timer With {.Interval = 50}
+    Private DriverThread As Threading.Thread
 
     ''' <summary>The main window, shown once and kept for all tests.</summary>
     Function Main() As WindowsApp.FrmMain
@@ -27,6 +28,13 @@ Module App
         For Each i As Object In items
             Answers.Enqueue(i)
         Next
+        ' A timer ticks only in its own thread's message loop, and xunit may run each test on
+        ' another thread: the driver is made anew on the thread whose dialogs it answers.
+        If DriverThread IsNot Threading.Thread.CurrentThread Then
+            Driver.Stop()
+            Driver = New Timer With {.Interval = 50}
+            DriverThread = Threading.Thread.CurrentThread
+        End If
         Driver.Start()
     End Sub
 
@@ -70,9 +78,7 @@ Module App
             Dim kind As String = f.GetType().Name
             If kind = "DialogForm" AndAlso TypeOf a Is String Then
                 Answers.Dequeue()
-                Dim combos = Controls(f).OfType(Of ComboBox)().Where(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox))
-                combos.First().Text = CStr(a)
-                Controls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Open" OrElse b.Text.Replace("&", "") = "Save").PerformClick()
+                AnswerFileDialog(f, CStr(a))
                 Exit Sub
             ElseIf kind = "MessageBoxForm" AndAlso TypeOf a Is String Then
                 Answers.Dequeue()
@@ -84,6 +90,12 @@ Module App
                 Exit Sub
             End If
         Next
+    End Sub
+
+    Private Sub AnswerFileDialog(ByVal f As Form, ByVal path As String)
+        Dim combos = Controls(f).OfType(Of ComboBox)().Where(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox))
+        combos.First().Text = path
+        Controls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Open" OrElse b.Text.Replace("&", "") = "Save").PerformClick()
     End Sub
 
     Private Function Controls(ByVal parent As Control) As IEnumerable(Of Control)
