@@ -8,8 +8,8 @@ bash install-shared-data.sh
 cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/* build/
 # One process per test class: Mono's Windows Forms keeps each window on the thread that made it,
 # and a class's tests keep to one thread.
-# The tests start from fresh user settings.
-rm -rf ~/.local/share/"Mono development team"/Tests_*
+# The tests start from fresh user settings and an empty recent-books list.
+rm -rf ~/.local/share/"Mono development team"/Tests_* /usr/share/Syranor/Webbookbinder/WBBMRUFiles.ini
 set +e
 rc=0
 : > build/test-output.txt
