@@ -56,8 +56,8 @@ Public Class FileTests
         Assert.True(File.Exists(copy & ".wbb"))
     End Sub
 
-    ' Job 7: Open loads the chosen book; a click on the recent-books list opens a book and keeps
-    ' its pin, in the list and in the saved list file.
+    ' Job 7: Open loads the chosen book, which Save then writes back in its own folder; a click on
+    ' the recent-books list opens a book and keeps its pin, in the list and in the saved list file.
     <Fact>
     Sub OpenDialogAndRecentBooks()
         Dim first As String = App.NewBook("opened1")
@@ -66,6 +66,9 @@ Public Class FileTests
         App.Click(App.Main().BtnOpen)
         Assert.Equal("opened1", BookName)
         Assert.Equal("opened1", App.Main().TxtStatusCurrentOpenBook.Caption)
+        App.Main().TxtBackColor.EditValue = "654321"
+        App.Click(App.Main().BtnSave)
+        Assert.Equal("654321", New Settings(first & ".wbb").Items("BackColor"))
 
         Dim panel As Control = CType(GetType(FrmMain).GetProperty("pcAppMenuFileLabels", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(App.Main()), Control)
         Dim entry As AppMenuFileLabel = panel.Controls.OfType(Of AppMenuFileLabel)().First(Function(l) App.LinuxPath(CStr(l.Tag)) = App.LinuxPath(second & ".wbb"))
@@ -215,9 +218,9 @@ Public Class FileTests
         Assert.Equal("test@example.org", WindowsApp.My.MySettings.Default.UserEmail)
     End Sub
 
-    ' Job 18: the about box shows the version, Help reaches the help library, "Get toolbars"
-    ' fails only for want of a desktop opener, and Exit with unsaved changes asks first
-    ' (Cancel keeps the window).
+    ' Job 18: the about box shows the version, Help hands the shipped help file to the help
+    ' library, "Get toolbars" fails only for want of a desktop opener, and Exit with unsaved
+    ' changes asks first (Cancel keeps the window).
     <Fact>
     Sub AboutHelpGetToolbarsAndExit()
         Dim version As String = ""
@@ -229,6 +232,7 @@ Public Class FileTests
         Assert.Equal("Version " & WindowsApp.My.MyProject.Application.Info.Version.ToString(), version)
 
         App.Click(App.Main().BtnHelp)
+        Assert.True(File.Exists(App.LinuxPath(HFile(1))))
         Dim opener As Boolean = Environment.GetEnvironmentVariable("PATH").Split(":"c).Any(Function(p) File.Exists(Path.Combine(p, "xdg-open")))
         Try
             App.Click(App.Main().BtnGetToolBarFromWebsite)
@@ -284,7 +288,8 @@ Public Class FileTests
     End Sub
 
     ' Rule: the recent-books list drops its placeholder for the first book, holds nine entries
-    ' at most by trimming the oldest unpinned one, and keeps a pin when a book is re-added.
+    ' at most by trimming the oldest unpinned one, and keeps a pin when a book is re-added, also
+    ' when it is spelt with "\" instead of "/".
     <Fact>
     Sub RecentListPlaceholderPinsAndNineAtMost()
         Dim kind As Type = GetType(FrmMain).GetNestedType("MRUArrayList", BindingFlags.NonPublic)
@@ -305,5 +310,8 @@ Public Class FileTests
         Assert.Equal("/b/pinned.wbb", list(0))
         Assert.True(panel.Controls.OfType(Of AppMenuFileLabel)().Single(Function(l) CStr(l.Tag) = "/b/pinned.wbb").Checked)
         Assert.Equal(9, panel.Controls.Count)
+        insert("\b\pinned.wbb")
+        Assert.Equal(9, list.Count)
+        Assert.Equal(1, panel.Controls.OfType(Of AppMenuFileLabel)().Count(Function(l) App.LinuxPath(CStr(l.Tag)) = "/b/pinned.wbb"))
     End Sub
 End Class

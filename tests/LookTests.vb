@@ -211,7 +211,7 @@ Public Class LookTests
     End Sub
 
     ' Job 14: the option check items (ChkEmboss, ChkGlossyPages, ChkHardCover joined to
-    ' ChkButton_CheckedChanged), sound (BtnSoundEnable), maximum zoom, zoom box position, font.
+    ' ChkButton_CheckedChanged), sound (BtnSoundEnable), maximum zoom, zoom box position, font and size.
     <Fact>
     Sub ViewerOptionsFollowIntoXml()
         Dim dir As String = NewBook("options")
@@ -232,6 +232,8 @@ Public Class LookTests
         F.RGBiFont.Gallery.RaiseItemClick(F.RGBiFont.Gallery.Groups(0).Items(1))
         App.Click(F.BtnRefreshBook)
         Assert.Equal(F.RGBiFont.Gallery.Groups(0).Items(1).Hint, Xml(dir, "Fonts"))
+        F.TxtFontSize.EditValue = "16"
+        Assert.Equal("16", Xml(dir, "FontSize"))
     End Sub
 
     ' Job 14 rule: the XML writer maps zoom box positions 1 to 9 onto a 3x3 grid, row by row.

@@ -602,6 +602,11 @@ Partial Public Class FrmMain
         Generate_Code("XML")
     End Sub
 
+    Private Sub TxtFontSize_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtFontSize.EditValueChanged
+        FontSize = CInt(TxtFontSize.EditValue)
+        Generate_Code("XML")
+    End Sub
+
     Private Sub BtnSoundEnable_CheckedChanged(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BtnSoundEnable.CheckedChanged
         ' The caption names what a click does next, as OpenBook sets it.
         SoundEnabled = Not SoundEnabled

@@ -26,9 +26,9 @@ Partial Public Class FrmMain
                 ' Matching an existing path drops that entry so the book is re-added as the
                 ' newest, keeping its pin. Exit For is needed because disposing the label changes the collection
                 ' being looped over.
-                If ctrl.Tag.Equals(filePath) Then
+                If ctrl.Tag.Replace("\", "/").Equals(filePath.Replace("\", "/")) Then
                     check = check Or ctrl.Checked
-                    Me.Remove(filePath)
+                    Me.Remove(ctrl.Tag)
                     RemoveHandler ctrl.LabelClick, AddressOf OnLabelClick
                     ctrl.Dispose()
                     Exit For

@@ -30,6 +30,7 @@ Partial Public Class FrmMain
 
                 BookFilePath = CStr(BookProperties.Items("BookFilePath"))
                 BookName = CStr(BookProperties.Items("BookName"))
+                BookRootPath = Path.GetDirectoryName(Bestandnaam)
                 TxtStatusCurrentOpenBook.Caption = BookName
             End If
 

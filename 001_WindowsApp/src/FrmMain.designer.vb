@@ -856,6 +856,7 @@ Partial Class FrmMain
         Me.RGBiFont.Name = "RGBiFont"
         Me.TxtFontSize.Caption = "Size"
         Me.TxtFontSize.Edit = Me.RepositoryItemComboBox2
+        Me.TxtFontSize.EditValue = "11"
         Me.TxtFontSize.Id = 108
         Me.TxtFontSize.Name = "TxtFontSize"
         Me.BtnApplicationSkin.Caption = "Skin"

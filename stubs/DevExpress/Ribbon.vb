@@ -752,12 +752,13 @@ Namespace DevExpress.XtraBars.Ribbon
             Dim pane As PopupControlContainer = RightPaneControlContainer
             If pane IsNot Nothing AndAlso ShowRightPane Then
                 If pane.Parent IsNot Nothing Then pane.Parent.Controls.Remove(pane)
+                ' Read before docking: docked in the new content panel the pane takes that panel's size.
+                h = Math.Max(h, pane.Height)
                 pane.Dock = DockStyle.Fill
                 pane.Visible = True
                 content.Controls.Add(pane)
                 pane.BringToFront()
                 width += RightPaneWidth
-                h = Math.Max(h, pane.Height)
             End If
             content.Size = New Size(width, Math.Max(h, 120))
             _window = New PopupWindow(content)
