@@ -64,19 +64,16 @@ Namespace DevExpress.XtraBars.Ribbon
 
     Public Delegate Sub RibbonPageGroupEventHandler(ByVal sender As Object, ByVal e As RibbonPageGroupEventArgs)
 
-    ''' <summary>A captioned group of item links on a ribbon page.</summary>
-    Public Class RibbonPageGroup
+    ''' <summary>What a ribbon page and a page group share: a name, a tag, a caption and
+    ''' visibility, whose changes lay the ribbon out again.</summary>
+    Public MustInherit Class RibbonElement
         Inherits Component
         Private _text As String = ""
         Private _visible As Boolean = True
-        Private _showCaptionButton As Boolean = True
-        Private ReadOnly _links As New BarItemLinkCollection()
 
-        Public Event CaptionButtonClick As RibbonPageGroupEventHandler
-
-        Public Sub New()
+        Protected Sub New()
         End Sub
-        Public Sub New(ByVal text As String)
+        Protected Sub New(ByVal text As String)
             _text = text
         End Sub
 
@@ -103,6 +100,21 @@ Namespace DevExpress.XtraBars.Ribbon
                 BarItem.NotifyLayout()
             End Set
         End Property
+    End Class
+
+    ''' <summary>A captioned group of item links on a ribbon page.</summary>
+    Public Class RibbonPageGroup
+        Inherits RibbonElement
+        Private _showCaptionButton As Boolean = True
+        Private ReadOnly _links As New BarItemLinkCollection()
+
+        Public Event CaptionButtonClick As RibbonPageGroupEventHandler
+
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal text As String)
+            MyBase.New(text)
+        End Sub
 
         Public Property ShowCaptionButton As Boolean
             Get
@@ -125,14 +137,15 @@ Namespace DevExpress.XtraBars.Ribbon
         End Sub
     End Class
 
-    Public Class RibbonPageGroupCollection
-        Inherits System.Collections.ObjectModel.Collection(Of RibbonPageGroup)
-        Public Sub AddRange(ByVal groups As RibbonPageGroup())
-            For Each g As RibbonPageGroup In groups
-                Add(g)
+    ''' <summary>Pages or page groups: adding or removing one lays the ribbon out again.</summary>
+    Public Class RibbonElementCollection(Of T As RibbonElement)
+        Inherits System.Collections.ObjectModel.Collection(Of T)
+        Public Sub AddRange(ByVal elements As T())
+            For Each e As T In elements
+                Add(e)
             Next
         End Sub
-        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As RibbonPageGroup)
+        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As T)
             MyBase.InsertItem(index, item)
             BarItem.NotifyLayout()
         End Sub
@@ -142,42 +155,20 @@ Namespace DevExpress.XtraBars.Ribbon
         End Sub
     End Class
 
+    Public Class RibbonPageGroupCollection
+        Inherits RibbonElementCollection(Of RibbonPageGroup)
+    End Class
+
     ''' <summary>One tab of the ribbon.</summary>
     Public Class RibbonPage
-        Inherits Component
-        Private _text As String = ""
-        Private _visible As Boolean = True
+        Inherits RibbonElement
         Private ReadOnly _groups As New RibbonPageGroupCollection()
 
         Public Sub New()
         End Sub
         Public Sub New(ByVal text As String)
-            _text = text
+            MyBase.New(text)
         End Sub
-
-        Public Property Name As String
-        Public Property Tag As Object
-
-        Public Property Text As String
-            Get
-                Return _text
-            End Get
-            Set(ByVal value As String)
-                _text = If(value, "")
-                BarItem.NotifyLayout()
-            End Set
-        End Property
-
-        Public Property Visible As Boolean
-            Get
-                Return _visible
-            End Get
-            Set(ByVal value As Boolean)
-                If _visible = value Then Return
-                _visible = value
-                BarItem.NotifyLayout()
-            End Set
-        End Property
 
         Public ReadOnly Property Groups As RibbonPageGroupCollection
             Get
@@ -187,20 +178,7 @@ Namespace DevExpress.XtraBars.Ribbon
     End Class
 
     Public Class RibbonPageCollection
-        Inherits System.Collections.ObjectModel.Collection(Of RibbonPage)
-        Public Sub AddRange(ByVal pages As RibbonPage())
-            For Each p As RibbonPage In pages
-                Add(p)
-            Next
-        End Sub
-        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As RibbonPage)
-            MyBase.InsertItem(index, item)
-            BarItem.NotifyLayout()
-        End Sub
-        Protected Overrides Sub RemoveItem(ByVal index As Integer)
-            MyBase.RemoveItem(index)
-            BarItem.NotifyLayout()
-        End Sub
+        Inherits RibbonElementCollection(Of RibbonPage)
     End Class
 
     Public Class RibbonBarItems

@@ -607,11 +607,17 @@ Namespace DevExpress.XtraEditors.Repository
         End Function
     End Class
 
-    Public Class RepositoryItemTrackBar
+    ''' <summary>A repository item with a Minimum and Maximum; a change raises RangeChanged for
+    ''' the editors made from it.</summary>
+    Public MustInherit Class RepositoryItemRange
         Inherits RepositoryItem
         Private _min As Integer = 0
-        Private _max As Integer = 10
+        Private _max As Integer
         Friend Event RangeChanged As EventHandler
+
+        Protected Sub New(ByVal maximum As Integer)
+            _max = maximum
+        End Sub
 
         Public Property Minimum As Integer
             Get
@@ -632,6 +638,14 @@ Namespace DevExpress.XtraEditors.Repository
                 RaiseEvent RangeChanged(Me, EventArgs.Empty)
             End Set
         End Property
+    End Class
+
+    Public Class RepositoryItemTrackBar
+        Inherits RepositoryItemRange
+
+        Public Sub New()
+            MyBase.New(10)
+        End Sub
 
         Public Property SmallChange As Integer = 1
         Public Property LargeChange As Integer = 5
@@ -675,30 +689,11 @@ Namespace DevExpress.XtraEditors.Repository
     End Class
 
     Public Class RepositoryItemProgressBar
-        Inherits RepositoryItem
-        Private _min As Integer = 0
-        Private _max As Integer = 100
-        Friend Event RangeChanged As EventHandler
+        Inherits RepositoryItemRange
 
-        Public Property Minimum As Integer
-            Get
-                Return _min
-            End Get
-            Set(ByVal value As Integer)
-                _min = value
-                RaiseEvent RangeChanged(Me, EventArgs.Empty)
-            End Set
-        End Property
-
-        Public Property Maximum As Integer
-            Get
-                Return _max
-            End Get
-            Set(ByVal value As Integer)
-                _max = value
-                RaiseEvent RangeChanged(Me, EventArgs.Empty)
-            End Set
-        End Property
+        Public Sub New()
+            MyBase.New(100)
+        End Sub
 
         Friend Overrides Function CreateEditor() As BaseEdit
             Return New ProgressBarControl(Me)
