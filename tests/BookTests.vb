@@ -122,6 +122,25 @@ Public Class BookTests
         Assert.Contains("<Link Name=""Intro"" TargetPage=""2"" />", Xml(dir))
         Assert.Matches("page0002.jpg""[^>]*TearOff=""true""", Xml(dir))
         f.BtnPageTearOff.Down = False
+        ' Only a titled page gets a Label; a title with XML's special characters is escaped, and
+        ' the XML parses.
+        Assert.Matches("page0002.jpg""[^>]*Label=""Page2""", Xml(dir))
+        Assert.DoesNotMatch("page0001.jpg""[^>]*Label=", Xml(dir))
+        f.Gallery1.SelectedItem = f.Gallery1.Items(2)
+        f.TxtPageTitle.EditValue = "Q&A <""1"">"
+        App.Click(f.BtnPageTearOff)
+        Assert.Contains("<Link Name=""Q&amp;A &lt;&quot;1&quot;&gt;"" TargetPage=""3"" />", Xml(dir))
+        System.Xml.Linq.XDocument.Parse(Xml(dir))
+        f.BtnPageTearOff.Down = False
+        ' Right to left with an odd page count: the first thumbnail is Flash page 4, and so is
+        ' CurrentPage.
+        f.ChkRightToLeft.Checked = True
+        Try
+            f.Gallery1.SelectedItem = f.Gallery1.Items(0)
+            Assert.Equal(4, CurrentPage)
+        Finally
+            f.ChkRightToLeft.Checked = False
+        End Try
     End Sub
 
     ' Page order: move forward/back, to front/back and delete reorder the pages, and a deleted
@@ -184,6 +203,10 @@ Public Class BookTests
         LastPage = 2 : EvenAantalPaginas = True
         App.CallMain("Maak_WebbookBinder_XML", False)
         Assert.Equal(0, Count(Xml(dir), "pages/blancpage.jpg"))
+        ' In template mode the settings alone are written, and the file is closed with them.
+        App.CallMain("Maak_WebbookBinder_XML", True)
+        Assert.Contains("MinPagesBeforeFlip", Xml(dir))
+        Assert.DoesNotContain("</PageflipDataSet>", Xml(dir))
     End Sub
 
     ' Job 19: the converter by itself writes a thumbnail and a jpg zoom page per PDF page, at the

@@ -47,6 +47,14 @@ Public Class FileTests
         Assert.Equal("copy", BookName)
         Assert.Equal("copy", New Settings(copy & ".wbb").Items("BookName"))
 
+        ' A save as whose folder cannot be made (a file stands there) is refused with a message,
+        ' and the book stays the copy.
+        Dim blocked As String = Path.Combine(Path.GetDirectoryName(copy), "blocked")
+        File.WriteAllText(blocked, "")
+        App.Answer(blocked & ".wbb", "OK")
+        App.Click(App.Main().BtnSaveBookAs)
+        Assert.Equal({"copy", "False"}, {BookName, File.Exists(blocked & ".wbb").ToString()})
+
         File.Delete(copy & ".wbb")
         Bookhaschanges = True
         Dim closing As New FormClosingEventArgs(CloseReason.UserClosing, False)
@@ -67,6 +75,11 @@ Public Class FileTests
         Assert.Equal("opened1", BookName)
         Assert.Equal("opened1", App.Main().TxtStatusCurrentOpenBook.Caption)
         App.Main().TxtBackColor.EditValue = "654321"
+        ' Cancel on the save prompt keeps the book and its unsaved changes.
+        App.Main().BtnSelectBackcolor.EditValue = "&h654321"
+        App.Answer("Cancel")
+        App.Click(App.Main().BtnOpen)
+        Assert.Equal({"opened1", "True"}, {BookName, Bookhaschanges.ToString()})
         App.Click(App.Main().BtnSave)
         Assert.Equal("654321", New Settings(first & ".wbb").Items("BackColor"))
 
@@ -104,6 +117,14 @@ Public Class FileTests
             Application.DoEvents()
             Assert.Equal("123456", New Settings(dir & ".wbb").Items("BackColor"))
             Assert.Equal("fromtemplate", New Settings(dir & ".wbb").Items("BookName"))
+
+            ' A step that keeps failing (a folder stands where the .tmp goes) ends with a message.
+            Dim stuck As String = App.NewBook("stuck")
+            Directory.CreateDirectory(stuck & ".tmp")
+            App.Answer("OK")
+            gallery.RaiseItemClick(gallery.Groups.Cast(Of DevExpress.XtraBars.Ribbon.GalleryItemGroup)().SelectMany(Function(g) g.Items.Cast(Of DevExpress.XtraBars.Ribbon.GalleryItem)()).First(Function(i) i.Caption = name))
+            Assert.Equal(0, CType(GetType(App).GetField("Answers", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), Queue(Of Object)).Count)
+            Assert.Equal("stuck", BookName)
         Finally
             If Directory.Exists(tpl) Then Directory.Delete(tpl, True)
             File.Delete(tpl & ".wbt")
@@ -265,6 +286,12 @@ Public Class FileTests
         Assert.Equal("secret", Crypt(CStr(r.Items("FTPPassword"))))
         Assert.Equal("3", r.Items("NumberOfPages"))
         File.Delete(f)
+    End Sub
+
+    ' Rule: VoerCommandUit runs a command line, quotes included, and returns what it printed.
+    <Fact>
+    Sub CommandLineOutputIsReturned()
+        Assert.Equal("a  b" & vbLf, App.Main().VoerCommandUit("echo ""a  b"""))
     End Sub
 
     ' Rule: Crypt moves ASCII characters up by 128 and back, and leaves the caller's string alone.

@@ -56,6 +56,10 @@ Public Class LookTests
         Assert.Equal({"0xFF0000", "0x00FF00", "0x0000FF", "0x123456", "0xABCDEF"}, {Xml(dir, "BackgroundColour"), Xml(dir, "ToolbarBackColor"), Xml(dir, "ButtonColour"), Xml(dir, "ForeColour"), Xml(dir, "ToolTipsColour")})
         App.Click(F.BtnSwapColors)
         Assert.Equal({"0xABCDEF", "0xFF0000", "0x00FF00", "0x0000FF", "0x123456"}, {Xml(dir, "BackgroundColour"), Xml(dir, "ToolbarBackColor"), Xml(dir, "ButtonColour"), Xml(dir, "ForeColour"), Xml(dir, "ToolTipsColour")})
+        ' An emptied tooltip hex box, left, gives white, as the button colour does.
+        F.TxtTooltipColor.EditValue = ""
+        F.RepositoryItemTxtTooltipColor.RaiseLeave(Nothing, EventArgs.Empty)
+        Assert.Equal({"FFFFFF", "0xFFFFFF"}, {CStr(F.TxtTooltipColor.EditValue), Xml(dir, "ToolTipsColour")})
     End Sub
 
     ' Job 9 (BtnPickIndexBackColor, BtnSelectIndexBackcolor_EditValueChanged): the screen colour
@@ -130,6 +134,16 @@ Public Class LookTests
         Dim radial = F.GalleryGradients.Gallery.Groups(2).Items.Last()
         F.GalleryGradients.Gallery.RaiseItemClick(radial)
         Assert.Equal({"true", "radial", "0x000000", "75"}, {Xml(dir, "GradientFill"), Xml(dir, "GradientFillType"), Xml(dir, "GradientColor1"), Xml(dir, "GradientAlpha1")})
+        ' A tiles folder holding a file that is no image (a thumbnail cache) lists its images.
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "tiles" & Guid.NewGuid().ToString("N").Substring(0, 6))
+        Directory.CreateDirectory(folder)
+        File.WriteAllText(Path.Combine(folder, "Thumbs.db"), "not an image")
+        File.Move(Image(8, 8, ".png"), Path.Combine(folder, "tile.png"))
+        Dim group = F.GalleryTiles.Gallery.Groups(0)
+        Dim before As Integer = group.Items.Count
+        App.CallMain("WorkWithFilesInDir", New DirectoryInfo(folder), 0)
+        Assert.Equal(before + 1, group.Items.Count)
+        group.Items.Remove(group.Items.Last())
     End Sub
 
     ' Job 11: a picked logo (the pick dialog was run by hand; the harness's file answer is not taken
@@ -143,6 +157,9 @@ Public Class LookTests
         F.LoadLogo(logo)
         F.LogoPositions.Gallery.RaiseItemClick(F.LogoPositions.Gallery.Groups(0).Items(8))
         Assert.Equal({"resources/" & Path.GetFileName(logo), "BR"}, {Xml(dir, "Logo"), Xml(dir, "LogoPosition")})
+        Assert.True(File.Exists(dir & "/resources/" & Path.GetFileName(logo)))
+        ' Picking the book's own copy keeps it.
+        F.LoadLogo(dir & "/resources/" & Path.GetFileName(logo))
         Assert.True(File.Exists(dir & "/resources/" & Path.GetFileName(logo)))
         F.BtnLogoPosition.RaiseItemDoubleClick()
         Assert.Equal("TL", Xml(dir, "LogoPosition"))

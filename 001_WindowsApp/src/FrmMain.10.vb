@@ -171,6 +171,9 @@ Partial Public Class FrmMain
                 e.Cache.DrawRectangle(Pens.Black, e.Bounds)
                 e.Handled = True
         End Select
+        path.Dispose()
+        If linarGrBr IsNot Nothing Then linarGrBr.Dispose()
+        If brush IsNot Nothing Then brush.Dispose()
 
     End Sub
 
@@ -512,6 +515,7 @@ Partial Public Class FrmMain
         ' Only .jpg previews are listed, and each tag is the preview's own path.
         For Each file In aDir.GetFiles("*.jpg")
 
+            err = False
             Try
                 img = Image.FromFile(file.FullName.Replace("\", "/"))
             Catch synError

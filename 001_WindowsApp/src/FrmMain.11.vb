@@ -102,9 +102,13 @@ Partial Public Class FrmMain
         Dim fi As FileInfo
         For Each fi In aDir.GetFiles
             Dim myItem As New GalleryItem
-            ' Every file in the folder must load as an image, because Image.FromFile raises
-            ' otherwise and this method does not catch it.
-            Dim myimage As Image = Image.FromFile(fi.FullName.Replace("\", "/"))
+            ' A file that does not load as an image (e.g. a thumbnail cache) is skipped.
+            Dim myimage As Image
+            Try
+                myimage = Image.FromFile(fi.FullName.Replace("\", "/"))
+            Catch ex As Exception
+                Continue For
+            End Try
             myItem.Tag = fi.FullName
             myItem.Image = myimage
             myItem.HoverImage = myimage
@@ -190,6 +194,7 @@ Partial Public Class FrmMain
             ' are skipped.
             If Path.GetExtension(fi.Name) = ".jpg" Then
                 Dim myimage As Image
+                NoImage = False
                 Try
                     myimage = Image.FromFile(fi.FullName.Replace("\", "/"))
                 Catch ex As Exception
@@ -230,18 +235,25 @@ Partial Public Class FrmMain
             My.Computer.FileSystem.CopyFile(sourcepath & "\webbookbinder.swf", BookFilePath & "webbookbinder.swf", True)
         End Try
         ' The steps run in this order: save to .tmp, load the template, save it under the current
-        ' book's .wbb, reopen that .wbb, then delete the .tmp. Each step repeats until it
-        ' completes without an exception.
+        ' book's .wbb, reopen that .wbb, then delete the .tmp. Each step is tried up to 20 times,
+        ' 50 ms apart; a step that still fails stops the load with a message.
+        Dim Tries As Integer
+        Tries = 0
         Do
             Try
                 SaveBook(BookRootPath & "\" & BookName & ".tmp", False, False, "")
                 wait(50)
             Catch ex As Exception
-                Continue Do
+                Tries += 1
+                wait(50)
+                If Tries < 20 Then Continue Do
+                MsgBox("Error while loading the template: " & ex.Message)
+                Exit Sub
             End Try
             Exit Do
         Loop
 
+        Tries = 0
         Do
             Try
                 ' Loading the template replaces the current content, which the next step writes
@@ -249,36 +261,55 @@ Partial Public Class FrmMain
                 OpenBook(RootPath, True)
                 wait(50)
             Catch ex As Exception
-                Continue Do
+                Tries += 1
+                wait(50)
+                If Tries < 20 Then Continue Do
+                MsgBox("Error while loading the template: " & ex.Message)
+                Exit Sub
             End Try
             Exit Do
         Loop
 
+        Tries = 0
         Do
             Try
                 SaveBook(BookRootPath & "\" & BookName & ".wbb", False, False, "")
                 wait(50)
             Catch ex As Exception
-                Continue Do
+                Tries += 1
+                wait(50)
+                If Tries < 20 Then Continue Do
+                MsgBox("Error while loading the template: " & ex.Message)
+                Exit Sub
             End Try
             Exit Do
         Loop
+        Tries = 0
         Do
             Try
                 OpenBook(BookRootPath & "\" & BookName & ".wbb", False)
                 wait(50)
             Catch ex As Exception
-                Continue Do
+                Tries += 1
+                wait(50)
+                If Tries < 20 Then Continue Do
+                MsgBox("Error while loading the template: " & ex.Message)
+                Exit Sub
             End Try
             Exit Do
         Loop
 
+        Tries = 0
         Do
             Try
                 File.Delete(BookRootPath & "\" & BookName & ".tmp")
                 wait(50)
             Catch ex As Exception
-                Continue Do
+                Tries += 1
+                wait(50)
+                If Tries < 20 Then Continue Do
+                MsgBox("Error while loading the template: " & ex.Message)
+                Exit Sub
             End Try
             Exit Do
         Loop
@@ -348,14 +379,18 @@ Partial Public Class FrmMain
                 If dialog.ShowDialog() = DialogResult.OK Then
                     BookName = Path.GetFileNameWithoutExtension(dialog.FileName)
                     OpenBook(dialog.FileName, False)
+                Else
+                    Exit Sub
                 End If
                 dialog = Nothing
+            Else
+                Exit Sub
             End If
         End If
         'Kill converter if still running
         Dim aProc As Process()
         ' Any running page converter is stopped before the flag is cleared. The Exit Sub paths
-        ' above skip this step and the settings save.
+        ' above (Cancel included) skip this step, the settings save and the clearing.
         aProc = Process.GetProcessesByName("wbbpageconverter")
         Dim proc As Process
         For Each proc In aProc
@@ -372,8 +407,10 @@ Partial Public Class FrmMain
         ' A new book is not loaded while a conversion is running.
         If Converting = False Then
             OpendialogProcedure("(*.wbb)|*.wbb|Alle bestanden (*.*)|*.*")
+            ' Unsaved changes that the dialog kept (Cancel) stay marked.
+            Dim Changes As Boolean = Bookhaschanges
             Generate_Code("ALL")
-            Bookhaschanges = False
+            Bookhaschanges = Changes
         Else
             MessageBox.Show("Cannot load a new Webbook until conversion has finished.", "WebbookBinder", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If

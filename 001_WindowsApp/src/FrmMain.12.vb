@@ -263,7 +263,7 @@ Partial Public Class FrmMain
             Else
                 CallFlashProcedure("VBGotoPage", LastPage - Gallery1.Items.IndexOf(Gallery1.SelectedItem) + 1)
                 ZetPageRibbonKlaar(Gallery1.Items.IndexOf(Gallery1.SelectedItem) + 1)
-                CurrentPage = LastPage - ((Gallery1.Items.IndexOf(Gallery1.SelectedItem) + 1))
+                CurrentPage = LastPage - Gallery1.Items.IndexOf(Gallery1.SelectedItem) + 1
             End If
         End If
         If Gallery1.Items.Count = 0 Then Generate_Code("ALL")

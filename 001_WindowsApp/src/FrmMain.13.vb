@@ -212,6 +212,10 @@ Partial Public Class FrmMain
 
     Private Sub BtnSelectTooltipColor_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnSelectTooltipColor.EditValueChanged
 
+        ' As for the button colour, a bare "&h" prefix (an emptied text box) becomes white.
+        If BtnSelectTooltipColor.EditValue.ToString = "&h" Then
+            BtnSelectTooltipColor.EditValue = "&hffffff"
+        End If
         If OldTooltipColor <> Mid(Hex(BtnSelectTooltipColor.EditValue).ToString, 3) Then
             If Len(Hex(BtnSelectTooltipColor.EditValue).ToString) = 8 Then ToolTipColor = Mid(Hex(BtnSelectTooltipColor.EditValue).ToString, 3, 6) Else ToolTipColor = Hex(BtnSelectTooltipColor.EditValue).ToString
 
@@ -598,6 +602,8 @@ Partial Public Class FrmMain
         Dim g As Drawing.Graphics = Drawing.Graphics.FromImage(Bitmap)
         g.Clear(Drawing.Color.White)
         Bitmap.Save((BookFilePath + PageDir + "\blancpage.jpg").Replace("\", "/"), System.Drawing.Imaging.ImageFormat.Jpeg)
+        g.Dispose()
+        Bitmap.Dispose()
 
         ' The blank entry sits just past LastPage and is not counted in it.
         Dim Index As Integer = LastPage + 1
@@ -653,6 +659,7 @@ Partial Public Class FrmMain
                 End If
             End Using
             A1Bitmap1.Save(Paginafile.Replace("\", "/"), ImageFormat.Jpeg)
+            A1Bitmap1.Dispose()
             A1Bitmap1 = Nothing
 
             AddImagePage(Paginafile)
@@ -675,6 +682,7 @@ Partial Public Class FrmMain
             End Using
             Paginafile = ZoomPath & "\page" & Format(LastUsedPageNumber, "0000") & ".jpg"
             A1Bitmap.Save(Paginafile.Replace("\", "/"), image_type)
+            A1Bitmap.Dispose()
             A1Bitmap = Nothing
 
             AddImagePage(Paginafile)
@@ -693,6 +701,7 @@ Partial Public Class FrmMain
 
         End If
 
+        Bitmap.Dispose()
         Bitmap = Nothing
 
     End Sub

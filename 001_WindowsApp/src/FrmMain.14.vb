@@ -122,6 +122,7 @@ Partial Public Class FrmMain
         BtnSaveBook.Enabled = False
         BtnSaveBookAs.Enabled = False
         RibbonPageGroup13.Visible = False
+        RibbongroupUpload.Visible = False
         btnSaveasTemplate.Enabled = False
     End Sub
 
@@ -142,8 +143,8 @@ Partial Public Class FrmMain
         BtnSave.Enabled = True
         BtnSaveBook.Enabled = True
         BtnSaveBookAs.Enabled = True
-        ' ShowButtons also shows RibbonPageGroup2 and RibbongroupUpload, which HideButtons leaves
-        ' alone, so they stay visible after a later hide.
+        ' ShowButtons also shows RibbonPageGroup2, which HideButtons leaves alone, so it stays
+        ' visible after a later hide.
         RibbonPageGroup2.Visible = True
         RibbongroupUpload.Visible = True
         RibbonPageGroup13.Visible = True
@@ -293,7 +294,7 @@ Partial Public Class FrmMain
             bi.Caption = Path.GetFileNameWithoutExtension(language)
             bi.Tag = Path.GetFileNameWithoutExtension(language)
             MenuLanguage.ItemLinks.Add(bi)
-            bi.Name = "btn" + Path.GetFileNameWithoutExtension(TooltipLanguageFile)
+            bi.Name = "btn" + Path.GetFileNameWithoutExtension(language)
 
             AddHandler bi.CheckedChanged, AddressOf BtnLanguage_CheckedChanged
             ' The first language file gets Checked = True after its handler is attached, so

@@ -14,6 +14,15 @@ Partial Public Class FrmMain
 
     Public Function VoerCommandUit(ByVal Command As String) As String
         Dim myProcess As New Process()
+        ' The command line runs through the command interpreter (the shell under Mono), which
+        ' gets it as one argument.
+        myProcess.StartInfo.FileName = "cmd.exe"
+        myProcess.StartInfo.Arguments = "/c " & Command
+        If Environment.OSVersion.Platform = PlatformID.Unix Then myProcess.StartInfo.FileName = "/bin/sh" : myProcess.StartInfo.Arguments = "-c """ & Command.Replace("\", "\\").Replace("""", "\""") & """"
+        myProcess.StartInfo.UseShellExecute = False
+        myProcess.StartInfo.RedirectStandardOutput = True
+        myProcess.StartInfo.CreateNoWindow = True
+        myProcess.Start()
 
         Dim reader As StreamReader
         reader = myProcess.StandardOutput

@@ -81,7 +81,7 @@ Partial Public Class FrmMain
          Taal.Caption = System.IO.Path.GetFileNameWithoutExtension(LanguageFile)
          Taal.Tag = System.IO.Path.GetFileNameWithoutExtension(LanguageFile)
          MenuLanguage.ItemLinks.Add(Taal)
-         Taal.Name = "btn" & System.IO.Path.GetFileNameWithoutExtension(TooltipLanguageFile)
+         Taal.Name = "btn" & System.IO.Path.GetFileNameWithoutExtension(LanguageFile)
          ' The handler is attached only after Checked is set, so marking the current language does
          ' not fire BtnLanguage_CheckedChanged during load.
          AddHandler Taal.CheckedChanged, AddressOf BtnLanguage_CheckedChanged
@@ -158,9 +158,8 @@ Partial Public Class FrmMain
                ShowButtons()
             End If
          End If
-
-         StillLoading = False
       End If
+      StillLoading = False
    End Sub
 
 
@@ -479,6 +478,7 @@ BEGIN:
          PrepareDirectories(True)
       Catch ex As Exception
          MessageBox.Show("Cannot save template.")
+         Exit Sub
       End Try
 
       'save as template

@@ -30,10 +30,13 @@ Partial Public Class FrmMain
         If ISsaveas = True Then
             Try
                 ' Copies the old book folder to a folder beside the new file, named after it,
-                ' overwriting files there. A failed copy is ignored and the settings are still
-                ' written.
+                ' overwriting files there. A failed copy is reported and nothing is saved; the
+                ' book stays in its own folder under its own name.
                 My.Computer.FileSystem.CopyDirectory(Path.GetDirectoryName(SaveAsFrom), Path.GetDirectoryName(Bestandnaam) & "\" & Path.GetFileNameWithoutExtension(Bestandnaam), True)
             Catch ex As Exception
+                BookName = Path.GetFileName(Path.GetDirectoryName(BookFilePath))
+                MsgBox("Error while copying the book to: " & Path.GetDirectoryName(Bestandnaam) & "\" & Path.GetFileNameWithoutExtension(Bestandnaam) & vbCrLf & ex.Message)
+                Exit Sub
             End Try
             ' BookFilePath always ends in a backslash, because file names such as index.html and
             ' background.swf are appended to it directly. Example: C:\Books\Demo.wbb gives root
@@ -239,13 +242,16 @@ Partial Public Class FrmMain
         'als logo dir bestaat controleren op bestand 
         If Directory.Exists(dirpath) = True Then
             ' An existing copy is deleted and copied again so a changed original replaces it.
-            ' Logo_File keeps pointing at the original in this branch.
+            ' Logo_File keeps pointing at the original in this branch. A Logo_File that is the
+            ' copy itself is left as it is.
             If File.Exists(dirpath & "\" & Path.GetFileName(Logo_File)) = True Then
                 ' bestand is aanwezig doe niets tenzij het is bijgewerkt
                 ' verwijderen kopie en kopieren vaan origineel 
                 Try
-                    My.Computer.FileSystem.DeleteFile(dirpath & "\" & Path.GetFileName(Logo_File))
-                    FileCopy(Logo_File, dirpath & "\" & Path.GetFileName(Logo_File))
+                    If Path.GetFullPath(Logo_File.Replace("\", "/")) <> Path.GetFullPath((dirpath & "\" & Path.GetFileName(Logo_File)).Replace("\", "/")) Then
+                        My.Computer.FileSystem.DeleteFile(dirpath & "\" & Path.GetFileName(Logo_File))
+                        FileCopy(Logo_File, dirpath & "\" & Path.GetFileName(Logo_File))
+                    End If
                 Catch ex As Exception
                 End Try
             Else

@@ -13,14 +13,15 @@ Partial Public Class FrmMain
     Private Sub Maak_WebbookBinder_XML(Optional ByVal Istemplate As Boolean = False)
         If XtraTabFlash.Visible = True Then
             If BookName = Nothing Then Exit Sub
+            Dim sw As StreamWriter = Nothing
             Try
                 ' False overwrites any existing file rather than appending to it.
-                Dim sw As New StreamWriter(BookFilePath & "\resources\webbookbinder.xml", False)
+                sw = New StreamWriter(BookFilePath & "\resources\webbookbinder.xml", False)
                 Dim PageName As String
 
-                sw.Write("<?xml version=" + Chr(34) + "1.0" + Chr(34) + " standalone=" + Chr(34) + "yes" + Chr(34) + " encoding=" + Chr(34) + "utf-8" + Chr(34) + "?>" + Chr(13) + Chr(10))
+                sw.Write("<?xml version=" + Chr(34) + "1.0" + Chr(34) + " encoding=" + Chr(34) + "utf-8" + Chr(34) + " standalone=" + Chr(34) + "yes" + Chr(34) + "?>" + Chr(13) + Chr(10))
                 sw.Write("<PageflipDataSet>" + Chr(13) + Chr(10))
-                sw.Write("<Settings " + "PageWidth=" + Chr(34) & JpgPageWidth & Chr(34) & "" + "PageHeight=" + Chr(34) & JpgPageHeight & Chr(34) & "" + Chr(13) + Chr(10))
+                sw.Write("<Settings " + "PageWidth=" + Chr(34) & JpgPageWidth & Chr(34) & " " + "PageHeight=" + Chr(34) & JpgPageHeight & Chr(34) & "" + Chr(13) + Chr(10))
 
                 If Tiled Then
                     sw.Write("Tiled = " + Chr(34) + "true" + Chr(34) & "" & Chr(13) & Chr(10))
@@ -287,9 +288,9 @@ Partial Public Class FrmMain
                         PageName = Path.GetFileName(Pagina(t, 1))
                         ' The wait page is swapped for its swf counterpart, which gets the page
                         ' size through the query string. For example, 500x700 pages give
-                        ' "waitpage.swf?PH=700&PW=500".
+                        ' "waitpage.swf?PH=700&PW=500" (written with &amp;).
                         If PageName = "waitpage.jpg" Then
-                            PageName = "waitpage.swf?PH=" & JpgPageHeight & "&PW=" & JpgPageWidth
+                            PageName = "waitpage.swf?PH=" & JpgPageHeight & "&amp;PW=" & JpgPageWidth
                         End If
 
                         sw.Write("<PageData PageFile=" + Chr(34) + "pages/" & PageName & Chr(34) + " ")
@@ -312,7 +313,7 @@ Partial Public Class FrmMain
 
                         ' PageName is the 1-based position in the book, not the file name.
                         sw.Write(" PageName=" + Chr(34) & t & Chr(34) + " ")
-                        If Pagina(t, 4) <> "" Then
+                        If Pagina(t, 3) <> "" Then
                             sw.Write(" Label=" + Chr(34) + "Page" & t & "" + Chr(34) + " ")
                         End If
 
@@ -340,23 +341,25 @@ Partial Public Class FrmMain
                         Dim g As Graphics = System.Drawing.Graphics.FromImage(bmp)
                         g.Clear(Color.White)
                         bmp.Save((BookFilePath & PageDir & "\blancpage.jpg").Replace("\", "/"), ImageFormat.Jpeg)
+                        g.Dispose()
+                        bmp.Dispose()
 
 
                     End If
                     sw.Write("</PageOrder>" & "" & Chr(13) & Chr(10))
                     sw.Write("<TableOfContents>" & "" & Chr(13) & Chr(10))
-                    sw.Write("<Title Name= " & Chr(34) & TOC_Title & Chr(34) & " />" & Chr(13) & Chr(10))
+                    sw.Write("<Title Name= " & Chr(34) & Security.SecurityElement.Escape(TOC_Title) & Chr(34) & " />" & Chr(13) & Chr(10))
                     Dim linkgevonden As Boolean = False
                     ' Only pages with a label in column 3 get a table of contents entry.
                     For t As Integer = 1 To LastPage
                         If Pagina(t, 3) <> "" And Pagina(t, 3) <> Nothing Then
                             linkgevonden = True
                             If ChkRightToLeft.Checked <> True Then
-                                sw.Write("<Link Name=" + Chr(34) & Pagina(t, 3) & Chr(34) + " TargetPage=" + Chr(34) & t & Chr(34) + " />" & Chr(13) & Chr(10))
+                                sw.Write("<Link Name=" + Chr(34) & Security.SecurityElement.Escape(Pagina(t, 3)) & Chr(34) + " TargetPage=" + Chr(34) & t & Chr(34) + " />" & Chr(13) & Chr(10))
                             Else
                                 ' In right-to-left mode the target is mirrored. For example, with
                                 ' LastPage 10, page 3 links to 8.
-                                sw.Write("<Link Name=" + Chr(34) & Pagina(t, 3) & Chr(34) + " TargetPage=" + Chr(34) & LastPage + 1 - t & Chr(34) + " />" & Chr(13) & Chr(10))
+                                sw.Write("<Link Name=" + Chr(34) & Security.SecurityElement.Escape(Pagina(t, 3)) & Chr(34) + " TargetPage=" + Chr(34) & LastPage + 1 - t & Chr(34) + " />" & Chr(13) & Chr(10))
                             End If
                         End If
                     Next
@@ -373,6 +376,8 @@ Partial Public Class FrmMain
                 End If
             Catch ex As Exception
 
+            Finally
+                If sw IsNot Nothing Then sw.Close()
             End Try
         End If
     End Sub
@@ -462,7 +467,7 @@ Partial Public Class FrmMain
         ' which keeps the cast in DragDrop valid.
         If e.Data.GetDataPresent(DataFormats.Bitmap) Then
             ' sender is Object, so BackColor is set late-bound; this needs Option Strict Off. The
-            ' highlight is reset to DimGray in DragLeave.
+            ' highlight is reset to DimGray in DragLeave or DragDrop.
             sender.backcolor = Color.DodgerBlue
             If (e.KeyState And 8) = 8 Then
                 'The CTRL key is pressed, so allow copy
@@ -479,6 +484,8 @@ Partial Public Class FrmMain
         Dim dblClick_pic As PictureBox = DirectCast(sender, PictureBox)
         ' The cast relies on DragEnter having allowed only bitmap data.
         dblClick_pic.Image = DirectCast(e.Data.GetData(DataFormats.Bitmap), Bitmap)
+        ' DragLeave does not follow a drop, so the highlight is reset here.
+        sender.backcolor = Color.DimGray
         ' KeyState bit 8 is Ctrl, the same test DragEnter uses, so this branch runs for a move
         ' drop only.
         If (e.KeyState And 8) <> 8 Then

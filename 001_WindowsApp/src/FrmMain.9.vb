@@ -17,7 +17,7 @@ Partial Public Class FrmMain
         Do Until Len(TxtBackColor.EditValue) >= 6
             TxtBackColor.EditValue = TxtBackColor.EditValue + "0"
         Loop
-        WijzigAchtergrondKLeur(TxtBackColor.EditValue)
+        WijzigAchtergrondKLeur("&h" & TxtBackColor.EditValue)
     End Sub
 
 
@@ -82,6 +82,11 @@ Partial Public Class FrmMain
         Try : FileCopy((PDF_File), (PrintPath & "\" & Path.GetFileName(PDF_File)))
         Catch
             MsgBox("Error trying to copy PDF file to : " & PrintPath)
+            Cursor = Cursors.Arrow
+            BtnSaveBook.Enabled = True
+            BtnSaveBookAs.Enabled = True
+            BtnSave.Enabled = True
+            BtnPreview.Enabled = True
             Exit Sub
         End Try
         TxtPDFFile.Text = Path.GetFileName(OpenFileDialog1.FileName)

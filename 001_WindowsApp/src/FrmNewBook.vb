@@ -141,9 +141,9 @@ Public Class FrmNewBook
 
     Private Sub txtfilename_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtfilename.KeyDown
 
-        ' Key 13 is Enter, which skips the folder check that the OK button does.
+        ' Key 13 is Enter, which does what the OK button does, folder check included.
         If e.KeyValue = 13 Then
-            Call OpenNewBookNow()
+            BtnSaveOptions.PerformClick()
         End If
 
     End Sub

@@ -22,6 +22,7 @@ Public Class FrmTransformer
             g = Graphics.FromImage(bm)
             g.DrawImage(bm_temp1, New Rectangle(0, 0, width, height), 0, 0, bm_temp1.Width, bm_temp1.Height, GraphicsUnit.Pixel)
             g.DrawImage(bm_temp_wire, 0, 0, bm_temp_wire.Width, bm_temp_wire.Height)
+            bm_temp_wire.Dispose()
 
             ' Width - 1 and Height - 1 keep the right and bottom edges of the one-pixel border
             ' inside the image.

@@ -183,6 +183,7 @@ Module Public1
         m_Bitmap = New Bitmap(bm.Width, bm.Height)
         Dim gr As Graphics = Graphics.FromImage(m_Bitmap)
         gr.DrawImage(bm, 0, 0)
+        gr.Dispose()
         DestinationObject.backgroundimage = m_Bitmap
         bm.Dispose()
 

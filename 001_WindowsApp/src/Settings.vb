@@ -45,7 +45,7 @@ Public Class Settings
     'as you would a normal hashtable.
     '*******************************************************
     Public Sub LoadDOM()
-        Dim xNext As XmlElement
+        Dim xNext As XmlNode
 
         m_oItems = New Hashtable
         Dim xDoc As New XmlDocument
@@ -55,11 +55,12 @@ Public Class Settings
         ' Any load error ends reading quietly, keeping the entries read before it.
         Try
             xDoc.Load(filename)
-            xNext = CType(xDoc.DocumentElement.FirstChild, XmlElement)
+            xNext = xDoc.DocumentElement.FirstChild
             Do Until IsNothing(xNext)
-                ' A repeated element name throws here, so later elements are not loaded.
-                m_oItems.Add(xNext.Name, xNext.InnerText)
-                xNext = CType(xNext.NextSibling, XmlElement)
+                ' A repeated element name throws here, so later elements are not loaded. Comments
+                ' are passed over.
+                If TypeOf xNext Is XmlElement Then m_oItems.Add(xNext.Name, xNext.InnerText)
+                xNext = xNext.NextSibling
             Loop
         Catch ex As Exception
         Finally

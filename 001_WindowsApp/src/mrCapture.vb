@@ -53,9 +53,13 @@ Public Class mrCapture
         GDI32.SelectObject(hdcDest, hBitmap)
         ' SelectObject must run first so the copy lands in hBitmap; the raster code is SRCCOPY.
         GDI32.BitBlt(hdcDest, 0, 0, GDI32.GetDeviceCaps(hdcSrc, 8), GDI32.GetDeviceCaps(hdcSrc, 10), hdcSrc, 0, 0, &HCC0020)
-        ' The bitmap handle must still be valid here, so saving runs before Cleanup.
-        SaveImageAs(hBitmap, fileName, imageFormat)
-        Cleanup(hBitmap, hdcSrc, hdcDest)
+        ' The bitmap handle must still be valid here, so saving runs before Cleanup, which also
+        ' runs when saving fails.
+        Try
+            SaveImageAs(hBitmap, fileName, imageFormat)
+        Finally
+            Cleanup(hBitmap, hdcSrc, hdcDest)
+        End Try
     End Sub
 
     Private Sub Cleanup(ByVal hBitmap As Integer, ByVal hdcSrc As Integer, ByVal hdcDest As Integer)
@@ -66,8 +70,11 @@ Public Class mrCapture
     End Sub
 
     Private Sub SaveImageAs(ByVal hBitmap As Integer, ByVal fileName As String, ByVal imageFormat As ImageFormat)
-        Dim bitmap As New System.Drawing.Bitmap(System.Drawing.Bitmap.FromHbitmap(New IntPtr(hBitmap)), System.Drawing.Bitmap.FromHbitmap(New IntPtr(hBitmap)).Width, System.Drawing.Bitmap.FromHbitmap(New IntPtr(hBitmap)).Height)
-        bitmap.Save(fileName, imageFormat)
+        Using screen As System.Drawing.Bitmap = System.Drawing.Bitmap.FromHbitmap(New IntPtr(hBitmap))
+            Using bitmap As New System.Drawing.Bitmap(screen, screen.Width, screen.Height)
+                bitmap.Save(fileName, imageFormat)
+            End Using
+        End Using
     End Sub
 
 End Class

@@ -89,6 +89,8 @@ Public Class FrmConvert
         p.StartInfo.RedirectStandardOutput = True
         p.StartInfo.RedirectStandardError = True
         p.Start()
+        p.BeginOutputReadLine()
+        p.BeginErrorReadLine()
         p.WaitForExit()
         p.Close()
         ' Returns "ok" whatever pdf2swf does; its exit code and output are not checked.
