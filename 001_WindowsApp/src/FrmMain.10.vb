@@ -276,7 +276,10 @@ Partial Public Class FrmMain
                 ToolBarHeight = 90
             End If
         Catch ex As Exception
-            Console.Error.WriteLine("exception: {0}", ex.ToString())
+            ' The old skin is already gone, so the book is left without a toolbar.
+            MsgBox("Error while loading the toolbar: " & SkinName & vbCrLf & ex.Message)
+            RemoveToolbarFromBook()
+            Exit Sub
         End Try
 
         GalleryCurrentToolbar.Gallery.MakeVisible(e.Item)

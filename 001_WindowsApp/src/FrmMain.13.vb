@@ -128,7 +128,10 @@ Partial Public Class FrmMain
     Private Sub BtnSelectToolbarBackColor_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnSelectToolbarBackColor.EditValueChanged
 
         ' Any error while converting the toolbar value is ignored, and the previous colour stays
-        ' in use.
+        ' in use. As for the button colour, a bare "&h" prefix (an emptied text box) becomes white.
+        If BtnSelectToolbarBackColor.EditValue.ToString = "&h" Then
+            BtnSelectToolbarBackColor.EditValue = "&hffffff"
+        End If
         Try
             If OldToolbarColor <> Mid(BtnSelectToolbarBackColor.EditValue.ToString, 3) Then
                 If Len(Hex(BtnSelectToolbarBackColor.EditValue).ToString) = 8 Then ToolBarColor = Mid(Hex(BtnSelectToolbarBackColor.EditValue).ToString, 3, 6) Else ToolBarColor = Hex(BtnSelectToolbarBackColor.EditValue).ToString
@@ -327,6 +330,12 @@ Partial Public Class FrmMain
             msgresult = MessageBox.Show("Color scheme " + ColorScheme.ToString + " already exists!" + Chr(13) + Chr(10) + "Do you want to overwrite it?", "WebbookBinder", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If msgresult = DialogResult.Yes Then
                 SaveColorScheme(System.IO.Path.GetFileNameWithoutExtension(ColorSchemeXMLFile_User), ColorSchemeString, Replace(ColorScheme, " ", "_"))
+                ' The scheme's old gallery item gives way to the one added below.
+                For Each Group As DevExpress.XtraBars.Ribbon.GalleryItemGroup In GalleryColorScheme.Gallery.Groups
+                    For Each OldItem As DevExpress.XtraBars.Ribbon.GalleryItem In Group.Items
+                        If Replace(OldItem.Caption, " ", "_") = Replace(ColorScheme, " ", "_") Then Group.Items.Remove(OldItem) : Exit For
+                    Next
+                Next
             Else
                 Exit Sub
             End If

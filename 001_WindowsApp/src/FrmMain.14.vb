@@ -341,22 +341,27 @@ Partial Public Class FrmMain
         ' Create a Graphics object from the Bitmap.
         Dim GrfxDCBitmap As Graphics = Graphics.FromImage(ScreenCaptureBitmap)
 
-        ' Get the Windows handle to each Graphics object.
-        hDCScreen = GrfxDCScreen.GetHdc
+        ' Get the Windows handle to each Graphics object. hDCScreen keeps the display DC for DeleteDC.
+        Dim hDCGraphics As IntPtr = GrfxDCScreen.GetHdc
         Dim hDCBitmap As IntPtr = GrfxDCBitmap.GetHdc
 
         ' Copy the Screen-Capture image from the desktop to the bitmap.
-        BitBlt(hDCBitmap, 0, 0, ScreenResolutionWidth - 3, ScreenResolutionHeight, hDCScreen, UpperLeftX, UpperLeftY, &HCC0020)
+        BitBlt(hDCBitmap, 0, 0, ScreenResolutionWidth - 3, ScreenResolutionHeight, hDCGraphics, UpperLeftX, UpperLeftY, &HCC0020)
 
         ' Release the handle of each Graphics object.
-        GrfxDCScreen.ReleaseHdc(hDCScreen)
+        GrfxDCScreen.ReleaseHdc(hDCGraphics)
         GrfxDCBitmap.ReleaseHdc(hDCBitmap)
+        GrfxDCScreen.Dispose()
+        GrfxDCBitmap.Dispose()
+        DeleteDC(hDCScreen)
 
         ' Any old thumbnail is removed before the new one is saved under the same name.
         If IO.File.Exists(Bitmap2Save + ".jpg") Then IO.File.Delete(Bitmap2Save + ".jpg")
         ' The thumbnail is always 192x144, so a preview with another aspect ratio is stretched.
         ' The thumbnail is what gets returned, not the full capture.
-        ScreenCaptureBitmap = New Bitmap(ScreenCaptureBitmap, 192, 144)
+        Using FullCapture As Bitmap = ScreenCaptureBitmap
+            ScreenCaptureBitmap = New Bitmap(FullCapture, 192, 144)
+        End Using
         ScreenCaptureBitmap.Save((Bitmap2Save + ".jpg").Replace("\", "/"), System.Drawing.Imaging.ImageFormat.Jpeg)
         Return ScreenCaptureBitmap
     End Function

@@ -375,7 +375,7 @@ Partial Public Class FrmMain
                     sw = Nothing
                 End If
             Catch ex As Exception
-
+                MsgBox("Error while writing: " & BookFilePath & "resources\webbookbinder.xml" & vbCrLf & ex.Message)
             Finally
                 If sw IsNot Nothing Then sw.Close()
             End Try

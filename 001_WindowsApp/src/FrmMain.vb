@@ -182,6 +182,7 @@ Partial Public Class FrmMain
        "CreateDC" (ByVal lpDriverName As String, _
        ByVal lpDeviceName As String, ByVal lpOutput As String, _
        ByVal lpInitData As IntPtr) As IntPtr
+    Declare Function DeleteDC Lib "gdi32" (ByVal hdc As IntPtr) As Boolean
     ''' <summary>
     ''' GetPixel returns a COLORREF laid out as &amp;H00BBGGRR, with red and blue swapped relative
     ''' to Color.ToArgb. Convert it with ColorTranslator.FromWin32, not Color.FromArgb. For example,

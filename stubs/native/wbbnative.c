@@ -1,5 +1,5 @@
-/* Stand-in for the two Windows calls Mono has no entry for:
- * gdi32 CreateDC (FrmMain.PerformCapture) and hhctrl.ocx HtmlHelp (Public1.ShowContents).
+/* Stand-in for the Windows calls Mono has no entry for:
+ * gdi32 CreateDC and DeleteDC (FrmMain.PerformCapture) and hhctrl.ocx HtmlHelp (Public1.ShowContents).
  * Mapped in the programs' .exe.config with Mono dllmap entries. */
 #include <stdint.h>
 #include <stdlib.h>
@@ -12,13 +12,23 @@
 /* libgdiplus (the same library System.Drawing uses under Mono) */
 int GdipCreateBitmapFromScan0(int width, int height, int stride, int format, unsigned char *scan0, void **bitmap);
 int GdipGetImageGraphicsContext(void *image, void **graphics);
+int GdipDeleteGraphics(void *graphics);
+int GdipDisposeImage(void *image);
 #define PixelFormat32bppRGB 0x00022009
 
 /* A "display DC": a libgdiplus graphics on a bitmap holding what the screen shows now.
- * libgdiplus takes an HDC to be such a graphics (GdipCreateFromHDC, BitBlt). The pixels stay
- * alive with the DC; the program never deletes it. Without a display the bitmap is blank. */
+ * libgdiplus takes an HDC to be such a graphics (GdipCreateFromHDC, BitBlt). The bitmap and
+ * pixels stay alive with the DC until DeleteDC. Without a display the bitmap is blank. */
+struct display_dc {
+	void *graphics, *bitmap;
+	unsigned char *pixels;
+	struct display_dc *next;
+};
+static struct display_dc *display_dcs;
+
 static void *create_display_dc(void)
 {
+	struct display_dc *dc;
 	void *bitmap = NULL, *graphics = NULL;
 	unsigned char *pixels = NULL;
 	int width = 1024, height = 768, stride = 0;
@@ -46,7 +56,28 @@ static void *create_display_dc(void)
 		return NULL;
 	if (GdipGetImageGraphicsContext(bitmap, &graphics) != 0)
 		return NULL;
+	dc = malloc(sizeof *dc);
+	if (dc) {
+		*dc = (struct display_dc){ graphics, bitmap, pixels, display_dcs };
+		display_dcs = dc;
+	}
 	return graphics;
+}
+
+int DeleteDC(void *hdc)
+{
+	for (struct display_dc **p = &display_dcs; *p; p = &(*p)->next) {
+		struct display_dc *dc = *p;
+		if (dc->graphics == hdc) {
+			*p = dc->next;
+			GdipDeleteGraphics(dc->graphics);
+			GdipDisposeImage(dc->bitmap);
+			free(dc->pixels);
+			free(dc);
+			return 1;
+		}
+	}
+	return 0;
 }
 
 void *CreateDC(const void *driver, const void *device, const void *output, const void *initData) { return create_display_dc(); }
