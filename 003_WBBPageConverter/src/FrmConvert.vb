@@ -8,48 +8,47 @@ Public Class FrmConvert
         Dim bytes() As Byte = BitConverter.GetBytes(argb)
         Return BitConverter.ToUInt32(bytes, 0)
     End Function
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmConvert_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim sOutPagebase As String, sThumbSchaduw As String
-        Dim THOUSAND_JPEG As Integer, HUNDRED_JPEG As Integer, THOUSAND_SWF As Integer, HUNDRED_SWF As Integer
-        Dim TOTAL_PAGES As Integer, COUNT_PAGES As Integer, Showtrial As String
-        Dim sMapOutput As String, sMapThumbnails As String, sPagesPath As String, CreateSwf As String
-        Dim SwfResult As String, SaveJpg As Integer
+        Dim ZoomHeight As Integer, ZoomWidth As Integer, ThumbHeight As Integer, ThumbWidth As Integer
+        Dim LastPage As Integer, FirstPage As Integer, WireBinding As String
+        Dim sMapOutput As String, sMapThumbnails As String, sPdfFile As String, CreateSwf As String
 
         Dim CommandArgs As Array = Environment.GetCommandLineArgs()
         ' Arguments 1 to 13 are all positional and required; a missing one or a non-numeric count
         ' throws before any page is written.
-        TOTAL_PAGES = CommandArgs(1)
-        sPagesPath = CommandArgs(2)
+        LastPage = CommandArgs(1)
+        sPdfFile = CommandArgs(2)
         sMapThumbnails = CommandArgs(3)
         sMapOutput = CommandArgs(4)
-        HUNDRED_JPEG = CommandArgs(5)
-        THOUSAND_JPEG = CommandArgs(6)
-        HUNDRED_SWF = CommandArgs(7)
-        THOUSAND_SWF = CommandArgs(8)
+        ZoomWidth = CommandArgs(5)
+        ZoomHeight = CommandArgs(6)
+        ThumbWidth = CommandArgs(7)
+        ThumbHeight = CommandArgs(8)
         sOutPagebase = CommandArgs(9)
         sThumbSchaduw = CommandArgs(10)
-        Showtrial = CommandArgs(11)
-        COUNT_PAGES = CommandArgs(12)
+        WireBinding = CommandArgs(11)
+        FirstPage = CommandArgs(12)
         CreateSwf = CommandArgs(13)
 
         Dim Color1 As System.Drawing.Color
-        Dim thumbfolder As String
-        Dim Pagefolder As String
+        Dim thumbfile As String
+        Dim Pagefile As String
         Dim CaptionColor As Color
 
         Color1 = System.Drawing.Color.FromArgb(200, 200, 200)
         ImageViewer.JPEGQuality = 80
         ImageViewer.HighQuality = True
-        For Pagina As Int32 = COUNT_PAGES To TOTAL_PAGES
-            ' PDF page numbers count from COUNT_PAGES, so with COUNT_PAGES = 5 output page 5 is
+        For Pagina As Int32 = FirstPage To LastPage
+            ' PDF page numbers count from FirstPage, so with FirstPage = 5 output page 5 is
             ' PDF page 1.
-            ImageViewer.LoadMultiPage(sPagesPath, Pagina - COUNT_PAGES + 1)
+            ImageViewer.LoadMultiPage(sPdfFile, Pagina - FirstPage + 1)
             ' Flags match "TRUE" in any case; every other value counts as false.
             If UCase(CreateSwf) = "TRUE" Then
-                SwfResult = VoerCommandUit("""" & System.Windows.Forms.Application.StartupPath & "\pdf2swf""", " -G -z -p" & (Pagina - COUNT_PAGES + 1) & " """ & Replace(sPagesPath, """", "") & """ -o """ & Replace(sMapOutput, """", "") & "\page" & Format(Pagina, "0000") & ".swf""")
+                VoerCommandUit("""" & System.Windows.Forms.Application.StartupPath & "\pdf2swf""", " -G -z -p" & (Pagina - FirstPage + 1) & " """ & Replace(sPdfFile, """", "") & """ -o """ & Replace(sMapOutput, """", "") & "\page" & Format(Pagina, "0000") & ".swf""")
             Else
-                Pagefolder = sMapOutput & "\page" + Format(Pagina, "0000")
-                SaveJpg = ImageViewer.SaveBySize(Pagefolder, "jpg", HUNDRED_JPEG, THOUSAND_JPEG)
+                Pagefile = sMapOutput & "\page" + Format(Pagina, "0000")
+                ImageViewer.SaveBySize(Pagefile, "jpg", ZoomWidth, ZoomHeight)
             End If
             If UCase(sThumbSchaduw) = "TRUE" Then
                 ' Added after the full-size page is saved, so only the thumbnail shows the border.
@@ -57,23 +56,23 @@ Public Class FrmConvert
             End If
             CaptionColor = Color.FromArgb(0, 0, 0)
 
-            thumbfolder = sMapThumbnails & "\page" + Format(Pagina, "0000")
-            SaveJpg = ImageViewer.SaveBySize(thumbfolder & "_tmp", "jpg", HUNDRED_SWF, THOUSAND_SWF)
-            ImageViewer.FileName = thumbfolder & "_tmp.Jpg"
+            thumbfile = sMapThumbnails & "\page" + Format(Pagina, "0000")
+            ImageViewer.SaveBySize(thumbfile & "_tmp", "jpg", ThumbWidth, ThumbHeight)
+            ImageViewer.FileName = thumbfile & "_tmp.Jpg"
             ImageViewer.ShowImage = True
-            If UCase(Showtrial) = "TRUE" Then
+            If UCase(WireBinding) = "TRUE" Then
                 ' True only for even page numbers: 6 / 2 gives 3, but 7 / 2 = 3.5 rounds to 4, and
                 ' 8 is not 7. Even pages get the left ring near the right edge.
                 If CInt(Pagina / 2) * 2 = Pagina Then
-                    ImageViewer.DrawImage(HUNDRED_SWF - 7, 1, System.Windows.Forms.Application.StartupPath & "\Attributes\ringband_left.png", Color2Uint32(CaptionColor), 255)
+                    ImageViewer.DrawImage(ThumbWidth - 7, 1, System.Windows.Forms.Application.StartupPath & "\Attributes\ringband_left.png", Color2Uint32(CaptionColor), 255)
                 Else
                     ImageViewer.DrawImage(0, 1, System.Windows.Forms.Application.StartupPath & "\Attributes\ringband_right.png", Color2Uint32(CaptionColor), 255)
                 End If
             End If
             If UCase(sOutPagebase) = "TRUE" Then
-                ImageViewer.DrawImage(HUNDRED_SWF - 210, 10, System.Windows.Forms.Application.StartupPath & "\Attributes\Trialstamp.png", Color2Uint32(CaptionColor), 255)
+                ImageViewer.DrawImage(ThumbWidth - 210, 10, System.Windows.Forms.Application.StartupPath & "\Attributes\Trialstamp.png", Color2Uint32(CaptionColor), 255)
             End If
-            SaveJpg = ImageViewer.Save(thumbfolder, "jpg")
+            ImageViewer.Save(thumbfile, "jpg")
             ImageViewer.FileName = ""
         Next Pagina
         End
