@@ -219,9 +219,9 @@ Public Class LookTests
         App.Click(items2.First(Function(i) CStr(i.Tag) = "looktest"))
         Assert.Equal({"looktest", "Look help"}, {TooltipLanguage, F.TxtToolbarToc_Tooltip.Text})
         F.TxtToolbarSound_Tooltip.Text = "Look sound"
-        App.CallMain("SimpleButton1_Click", Nothing, EventArgs.Empty)
+        App.CallMain("BtnUpdateLanguage_Click", Nothing, EventArgs.Empty)
         Assert.Contains("<ToolbarSound_Tooltip>Look sound</ToolbarSound_Tooltip>", File.ReadAllText(lang))
-        App.CallMain("btnDeleteLang_Click_1", Nothing, EventArgs.Empty)
+        App.CallMain("btnDeleteLang_Click", Nothing, EventArgs.Empty)
         Assert.False(File.Exists(lang))
         Assert.NotEqual("looktest.xml", TooltipLanguageFile)
         F.XtraTabControl.SelectedTabPage = F.XtraTabFlash ' back from the language tab

@@ -4,8 +4,7 @@ Public Class ColorPicker
         Me.Close()
     End Sub
 
-    Private Sub Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim canvas As New ColorPickerCanvas()
+    Private Sub ColorPicker_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Shows the default instance, the same one btnQuit_Click closes.
         ColorPickerCanvas.Show()
     End Sub

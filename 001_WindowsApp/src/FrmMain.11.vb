@@ -22,15 +22,15 @@ Partial Public Class FrmMain
         GalleryAnimated.Gallery.MakeVisible(e.Item)
         TileImage = CStr(e.Item.Tag)
 
-        Dim filetocopy As Object = BookFilePath & "\resources\backimage.swf"
+        Dim filetocopy As String = BookFilePath & "\resources\backimage.swf"
         Teller += 1
         Try
-            If My.Computer.FileSystem.FileExists(CStr(filetocopy)) Then
+            If My.Computer.FileSystem.FileExists(filetocopy) Then
                 Try
                     ' CopyFile without overwrite raises if the target exists, so the old file is
                     ' removed first. If the delete fails, the copy raises and the message below is
                     ' shown.
-                    My.Computer.FileSystem.DeleteFile(CStr(filetocopy))
+                    My.Computer.FileSystem.DeleteFile(filetocopy)
                 Catch ex As Exception
 
                 End Try
@@ -38,12 +38,12 @@ Partial Public Class FrmMain
             ' The animated background is the .swf next to the preview image, found by cutting the
             ' last four characters off the path. For example, "C:\anim\wave.jpg" becomes
             ' "C:\anim\wave.swf", so previews need a three-letter extension.
-            My.Computer.FileSystem.CopyFile(Mid(TileImage, 1, Len(TileImage) - 4) & ".swf", CStr(filetocopy))
+            My.Computer.FileSystem.CopyFile(Mid(TileImage, 1, Len(TileImage) - 4) & ".swf", filetocopy)
             ' From here on TileImage names the copy inside the book's resources, not the gallery
             ' source.
-            TileImage = CStr(filetocopy)
+            TileImage = filetocopy
         Catch ex As Exception
-            MsgBox("Error while trying to copy background: " & Path.GetFileName(CStr(filetocopy)))
+            MsgBox("Error while trying to copy background: " & Path.GetFileName(filetocopy))
             ' After a failed copy the checked items, Tiled and the XML output stay as they were.
             Exit Sub
         End Try
@@ -73,7 +73,7 @@ Partial Public Class FrmMain
         RibbonControl.ForceInitialize()
         Dim spath As String = Application.StartupPath & "\tiles\"
         Dim di As DirectoryInfo = New DirectoryInfo(spath)
-        ind = CInt(WorkWithDirectory(di, 0))
+        ind = WorkWithDirectory(di, 0)
         ' Removes the group at the index returned by WorkWithDirectory, which is the last group
         ' added.
         GalleryTiles.Gallery.Groups.Remove(GalleryTiles.Gallery.Groups(ind))
@@ -82,7 +82,7 @@ Partial Public Class FrmMain
     ''' <summary>
     ''' Groups(GroupNr) must already exist when this is called, because its caption is set directly.
     ''' </summary>
-    Private Function WorkWithDirectory(ByVal aDir As DirectoryInfo, ByVal GroupNr As Integer) As Object
+    Private Function WorkWithDirectory(ByVal aDir As DirectoryInfo, ByVal GroupNr As Integer) As Integer
         WorkWithFilesInDir(aDir, GroupNr)
         GalleryTiles.Gallery.Groups(GroupNr).Caption = aDir.Name
         Dim mfi As DirectoryInfo
@@ -95,7 +95,7 @@ Partial Public Class FrmMain
         Next
         ' Returns the start index plus the number of direct subfolders. Starting at 0 with 3
         ' subfolders, it returns 3.
-        Return CObj(GroupNr)
+        Return GroupNr
     End Function
 
     Private Sub WorkWithFilesInDir(ByVal aDir As DirectoryInfo, ByVal GroupNr As Integer)
@@ -126,17 +126,17 @@ Partial Public Class FrmMain
         Dim filetocopy As String = BookFilePath & "\resources\backimage" & Path.GetExtension(TileImage)
         Teller += 1
         Try
-            If My.Computer.FileSystem.FileExists(CStr(filetocopy)) Then
+            If My.Computer.FileSystem.FileExists(filetocopy) Then
                 Try
-                    My.Computer.FileSystem.DeleteFile(CStr(filetocopy))
+                    My.Computer.FileSystem.DeleteFile(filetocopy)
                 Catch ex As Exception
 
                 End Try
             End If
-            My.Computer.FileSystem.CopyFile(TileImage, CStr(filetocopy))
-            TileImage = CStr(filetocopy)
+            My.Computer.FileSystem.CopyFile(TileImage, filetocopy)
+            TileImage = filetocopy
         Catch ex As Exception
-            MsgBox("Error while trying to copy background: " & Path.GetFileName(CStr(filetocopy)))
+            MsgBox("Error while trying to copy background: " & Path.GetFileName(filetocopy))
             Exit Sub
         End Try
 
@@ -161,15 +161,15 @@ Partial Public Class FrmMain
         'Init the gallery for Templates in the ribbon
         Dim ind As Integer
         RibbonControl.ForceInitialize()
-        Dim spath As String = CStr(DataPath & "\Templates\")
+        Dim spath As String = DataPath & "\Templates\"
         Dim di As DirectoryInfo = New DirectoryInfo(spath)
-        ind = CInt(WorkWithDirectory_Templates(di, 0))
+        ind = WorkWithDirectory_Templates(di, 0)
         ' One group exists before filling, and each folder adds another. With 2 folders there are
         ' 3 groups, items go into groups 0 and 1, and the empty last group is dropped.
         GalleryTemplates.Gallery.Groups.RemoveAt(GalleryTemplates.Gallery.Groups.Count - 1)
     End Sub
 
-    Private Function WorkWithDirectory_Templates(ByVal aDir As DirectoryInfo, ByVal GroupNr As Integer) As Object
+    Private Function WorkWithDirectory_Templates(ByVal aDir As DirectoryInfo, ByVal GroupNr As Integer) As Integer
         Dim mfi As DirectoryInfo
         Dim mmsub As DirectoryInfo = Nothing
         For Each mfi In aDir.GetDirectories
@@ -183,7 +183,7 @@ Partial Public Class FrmMain
             WorkWithFilesInTemplatesDir(mfi, GroupNr)
             GroupNr += 1
         Next
-        Return CObj(GroupNr)
+        Return GroupNr
     End Function
 
     Private Sub WorkWithFilesInTemplatesDir(ByVal aDir As DirectoryInfo, ByVal GroupNr As Integer)
@@ -217,7 +217,6 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub Gallerytemplates_Gallery_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.Ribbon.GalleryItemClickEventArgs) Handles GalleryTemplates.ItemClick
-        Dim i As Integer = 0
         Dim RootPath As String
 
         RootPath = CStr(e.Item.Tag)

@@ -291,7 +291,6 @@ Partial Public Class FrmMain
         Generate_Code("ALL")
     End Sub
     Private Sub BtnSaveBookAs_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BtnSaveBookAs.ItemClick
-        Dim xmlfilepath As String = ""
         SaveFileDialog.FileName = BookName
         SaveFileDialog.InitialDirectory = My.Settings.SelectedPathBook
         SaveFileDialog.Filter = "(*.wbb)|*.wbb|Alle bestanden (*.*)|*.*"
@@ -316,8 +315,7 @@ Partial Public Class FrmMain
 
             ' Add a gallery item with the specified caption and an image.
             Dim item As New DevExpress.XtraBars.Ribbon.GalleryItem()
-            Dim groupIndex As Integer = 0
-            GallerySkins.Gallery.Groups(groupIndex).Items.Add(item)
+            GallerySkins.Gallery.Groups(0).Items.Add(item)
             ' Normal image is 32x17 with a 2-pixel indent. The hover image is 70x36 with a 5-pixel
             ' indent.
             item.Image = GetSkinImage(editSkinButton, 32, 17, 2)

@@ -74,7 +74,7 @@ Partial Public Class FrmMain
     End Sub
     Private Sub BtnSelectIndexBackcolor_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnSelectIndexBackcolor.EditValueChanged
         ' Same conversion as the button colour: eight hex digits lose the alpha byte.
-        If Len(Hex(BtnSelectIndexBackcolor.EditValue).ToString) = 8 Then IndexBackColor = Mid(Hex(BtnSelectIndexBackcolor.EditValue).ToString, 3, 6) Else IndexBackColor = Hex(BtnSelectIndexBackcolor.EditValue).ToString
+        If Len(Hex(BtnSelectIndexBackcolor.EditValue)) = 8 Then IndexBackColor = Mid(Hex(BtnSelectIndexBackcolor.EditValue), 3, 6) Else IndexBackColor = Hex(BtnSelectIndexBackcolor.EditValue)
         Do While Len(IndexBackColor) < 6
             IndexBackColor = "0" + IndexBackColor
         Loop
@@ -103,8 +103,8 @@ Partial Public Class FrmMain
 
         ' Hex of an ARGB integer from the colour dialog gives eight digits with the alpha byte
         ' first. Only the last six are kept, so Color.Red (&HFFFF0000) becomes "FF0000".
-        If OldButtonColor <> Mid(Hex(BtnSelectButtonColor.EditValue).ToString, 3) Then
-            If Len(Hex(BtnSelectButtonColor.EditValue).ToString) = 8 Then ButtonColor = Mid(Hex(BtnSelectButtonColor.EditValue).ToString, 3, 6) Else ButtonColor = Hex(BtnSelectButtonColor.EditValue).ToString
+        If OldButtonColor <> Mid(Hex(BtnSelectButtonColor.EditValue), 3) Then
+            If Len(Hex(BtnSelectButtonColor.EditValue)) = 8 Then ButtonColor = Mid(Hex(BtnSelectButtonColor.EditValue), 3, 6) Else ButtonColor = Hex(BtnSelectButtonColor.EditValue)
             ' Left-pads short hex values to six digits, so Hex(255) = "FF" becomes "0000FF".
             Do While Len(ButtonColor) < 6
                 ButtonColor = "0" + ButtonColor
@@ -134,7 +134,7 @@ Partial Public Class FrmMain
         End If
         Try
             If OldToolbarColor <> Mid(BtnSelectToolbarBackColor.EditValue.ToString, 3) Then
-                If Len(Hex(BtnSelectToolbarBackColor.EditValue).ToString) = 8 Then ToolBarColor = Mid(Hex(BtnSelectToolbarBackColor.EditValue).ToString, 3, 6) Else ToolBarColor = Hex(BtnSelectToolbarBackColor.EditValue).ToString
+                If Len(Hex(BtnSelectToolbarBackColor.EditValue)) = 8 Then ToolBarColor = Mid(Hex(BtnSelectToolbarBackColor.EditValue), 3, 6) Else ToolBarColor = Hex(BtnSelectToolbarBackColor.EditValue)
                 Do While Len(ToolBarColor) < 6
                     ToolBarColor = "0" + ToolBarColor
                 Loop
@@ -219,8 +219,8 @@ Partial Public Class FrmMain
         If BtnSelectTooltipColor.EditValue.ToString = "&h" Then
             BtnSelectTooltipColor.EditValue = "&hffffff"
         End If
-        If OldTooltipColor <> Mid(Hex(BtnSelectTooltipColor.EditValue).ToString, 3) Then
-            If Len(Hex(BtnSelectTooltipColor.EditValue).ToString) = 8 Then ToolTipColor = Mid(Hex(BtnSelectTooltipColor.EditValue).ToString, 3, 6) Else ToolTipColor = Hex(BtnSelectTooltipColor.EditValue).ToString
+        If OldTooltipColor <> Mid(Hex(BtnSelectTooltipColor.EditValue), 3) Then
+            If Len(Hex(BtnSelectTooltipColor.EditValue)) = 8 Then ToolTipColor = Mid(Hex(BtnSelectTooltipColor.EditValue), 3, 6) Else ToolTipColor = Hex(BtnSelectTooltipColor.EditValue)
 
             Do While Len(ToolTipColor) < 6
                 ToolTipColor = "0" + ToolTipColor
@@ -247,7 +247,7 @@ Partial Public Class FrmMain
 
     End Sub
 
-    Private Sub BarTooltipAlpha_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SliderTooltipAlpha.EditValueChanged
+    Private Sub SliderTooltipAlpha_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SliderTooltipAlpha.EditValueChanged
 
         ToolTipAlpha = CInt(SliderTooltipAlpha.EditValue)
         ' The slider value is a percentage and is shown in the caption.
@@ -268,7 +268,7 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub SimpleButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnUpdateLanguage.Click
+    Private Sub BtnUpdateLanguage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnUpdateLanguage.Click
         SaveTooltipLanguage(LanguagePath + "\" + TooltipLanguageFile)
 
 
@@ -327,7 +327,7 @@ Partial Public Class FrmMain
 
         Catch ex As Exception
             Dim msgresult As DialogResult
-            msgresult = MessageBox.Show("Color scheme " + ColorScheme.ToString + " already exists!" + Chr(13) + Chr(10) + "Do you want to overwrite it?", "WebbookBinder", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            msgresult = MessageBox.Show("Color scheme " + ColorScheme + " already exists!" + Chr(13) + Chr(10) + "Do you want to overwrite it?", "WebbookBinder", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If msgresult = DialogResult.Yes Then
                 SaveColorScheme(System.IO.Path.GetFileNameWithoutExtension(ColorSchemeXMLFile_User), ColorSchemeString, Replace(ColorScheme, " ", "_"))
                 ' The scheme's old gallery item gives way to the one added below.
@@ -600,8 +600,6 @@ Partial Public Class FrmMain
         Converter_Timer.Enabled = True
     End Sub
     Private Sub AddBlancPage()
-        Dim Blacimage As Drawing.Image = My.Resources.BlancPage
-
         If Not My.Computer.FileSystem.FileExists(BookFilePath + PageDir + "\Blancpage.swf") Then FileSystem.FileCopy(Application.StartupPath + "\attributes\Blancpage.swf", BookFilePath + PageDir + "\Blancpage.swf")
 
 
@@ -628,7 +626,7 @@ Partial Public Class FrmMain
         If ImageFile = "" Then Return
 
         If Not System.IO.File.Exists(ImageFile) Then
-            MsgBox("Can't open " + CStr(ImageFile) + " !")
+            MsgBox("Can't open " + ImageFile + " !")
             Return
         End If
 

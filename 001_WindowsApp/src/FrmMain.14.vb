@@ -41,7 +41,7 @@ Partial Public Class FrmMain
                 JpgPageHeight = MaxDestinationHeight
                 JpgPageWidth = Me.ImageViewer.FileWidth * (JpgPageHeight / Me.ImageViewer.FileHeight)
             End If
-            OldLastpage = (LastPage) + 1
+            OldLastpage = LastPage + 1
             OriginalFileHeight = JpgPageHeight
             OriginalFileWidth = JpgPageWidth
         End If
@@ -73,7 +73,7 @@ Partial Public Class FrmMain
         ' gallery point at the resized, stamped copy and not at the source image.
         Pagina(InsertLastPage, 1) = BookFilePath + PageDir + "\" + Path.GetFileNameWithoutExtension(Imagefile) + Path.GetExtension(Imagefile)
 
-        Pagina(InsertLastPage, 2) = CType(InsertLastPage, String)
+        Pagina(InsertLastPage, 2) = InsertLastPage
         Pagina(InsertLastPage, 3) = ""
         Pagina(InsertLastPage, 4) = False
         ' Column 5 is always "jpg" here, whatever the source extension is.
@@ -157,7 +157,7 @@ Partial Public Class FrmMain
     ''' When an unsaved book is opend to save the new or open book as another wbb file for saving purposes
     ''' </summary>
     Private Sub OpslaanAls()
-        Dim result As System.Windows.Forms.DialogResult = New System.Windows.Forms.DialogResult
+        Dim result As System.Windows.Forms.DialogResult
         ' "Book1" marks a book never saved. Only then is the user asked for a file name, and
         ' Cancel leaves the path and name unchanged.
         If BookRootPath = "Book1" Then
@@ -267,7 +267,7 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub btnDeleteLang_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteLang.Click
+    Private Sub btnDeleteLang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteLang.Click
         Dim languageFile As String = LanguagePath + "\" + TooltipLanguageFile
         Dim count As Integer = 0
         If File.Exists(languageFile) Then
@@ -384,7 +384,7 @@ Partial Public Class FrmMain
 
 #Region "Help menu"
 
-    Private Sub BarButtonItem22_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BtnHelp.ItemClick
+    Private Sub BtnHelp_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BtnHelp.ItemClick
         ShowContents(1)
     End Sub
 
@@ -639,7 +639,7 @@ Partial Public Class FrmMain
 
 #Region "Ribbon code"
 
-    Private Sub RibbonGalleryBarItem2_GalleryItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.Ribbon.GalleryItemClickEventArgs) Handles GalleryZoomBoxPosition.GalleryItemClick
+    Private Sub GalleryZoomBoxPosition_GalleryItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.Ribbon.GalleryItemClickEventArgs) Handles GalleryZoomBoxPosition.GalleryItemClick
         ' Every item's image is cleared first, so the ok mark shows on the clicked position only.
         For Each GalItGp As GalleryItemGroup In e.Gallery.Groups
             For Each GalIt As DevExpress.XtraBars.Ribbon.GalleryItem In GalItGp.Items

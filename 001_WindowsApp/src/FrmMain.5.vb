@@ -190,7 +190,7 @@ Partial Public Class FrmMain
             ' True only for an even page count. For 7 pages, 7 / 2 = 3.5 rounds to 4 and 4 * 2 = 8
             ' <> 7, so it is False. For 8 pages, 4 * 2 = 8, so it is True. An odd count can never
             ' match, because the rounded half doubled is always even.
-            EvenAantalPaginas = CBool(CInt(Math.Round(LastPage / 2, 0)) * 2 = LastPage)
+            EvenAantalPaginas = CInt(Math.Round(LastPage / 2, 0)) * 2 = LastPage
             Lettertype = CStr(BookProperties.Items("Font"))
             TxtFontSize.EditValue = BookProperties.Items("FontSize")
             TxtForeColor.EditValue = BookProperties.Items("FontColor")
@@ -319,8 +319,7 @@ Partial Public Class FrmMain
             End If
 
         ElseIf Not Bestandnaam = "No Recent Books" Then
-            Dim result As DialogResult
-            result = MessageBox.Show("Could not find " & Bestandnaam & "!", "WebbookBinder", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show("Could not find " & Bestandnaam & "!", "WebbookBinder", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
         ' This also runs when the file was not found, so it then uses the LastPage of the book
         ' already open. Items(0) needs at least one gallery item.

@@ -469,7 +469,7 @@ Partial Public Class FrmMain
             ' sender is Object, so BackColor is set late-bound; this needs Option Strict Off. The
             ' highlight is reset to DimGray in DragLeave or DragDrop.
             sender.backcolor = Color.DodgerBlue
-            If (e.KeyState And 8) = 8 Then
+            If (e.KeyState And CtrlMask) = CtrlMask Then
                 'The CTRL key is pressed, so allow copy
                 e.Effect = DragDropEffects.Copy
             Else
@@ -486,9 +486,9 @@ Partial Public Class FrmMain
         dblClick_pic.Image = DirectCast(e.Data.GetData(DataFormats.Bitmap), Bitmap)
         ' DragLeave does not follow a drop, so the highlight is reset here.
         sender.backcolor = Color.DimGray
-        ' KeyState bit 8 is Ctrl, the same test DragEnter uses, so this branch runs for a move
-        ' drop only.
-        If (e.KeyState And 8) <> 8 Then
+        ' CtrlMask is the Ctrl bit of KeyState, the same test DragEnter uses, so this branch runs
+        ' for a move drop only.
+        If (e.KeyState And CtrlMask) <> CtrlMask Then
             MsgBox(sender.name)
             MsgBox(naam)
         End If

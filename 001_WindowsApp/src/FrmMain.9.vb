@@ -79,7 +79,7 @@ Partial Public Class FrmMain
 
         ' The copy in PrintPath is separate from the conversion below, which still reads the PDF
         ' from its original location in PDF_File.
-        Try : FileCopy((PDF_File), (PrintPath & "\" & Path.GetFileName(PDF_File)))
+        Try : FileCopy(PDF_File, PrintPath & "\" & Path.GetFileName(PDF_File))
         Catch
             MsgBox("Error trying to copy PDF file to : " & PrintPath)
             Cursor = Cursors.Arrow
@@ -213,7 +213,7 @@ Partial Public Class FrmMain
         myProcess.Close()
         Dim FileEntry As String
         For Each FileEntry In (Directory.GetFiles(BookFilePath & "\pages"))
-            If FileEntry.Substring((FileEntry.Length - 7), 7).ToString = "tmp.jpg" Then
+            If FileEntry.Substring(FileEntry.Length - 7, 7) = "tmp.jpg" Then
                 System.IO.File.Delete(FileEntry)
             End If
         Next
@@ -264,7 +264,7 @@ Partial Public Class FrmMain
                     Try
                         If My.Computer.FileSystem.FileExists(Pagina(ConverterCounterCopy, 1)) Then
                             Application.DoEvents()
-                            Gallery1.Items((ConverterCounterCopy - 1)).image = System.Drawing.Image.FromFile(Pagina(ConverterCounterCopy, 1).Replace("\", "/"))
+                            Gallery1.Items(ConverterCounterCopy - 1).image = System.Drawing.Image.FromFile(Pagina(ConverterCounterCopy, 1).Replace("\", "/"))
                             IsOk = True
                         End If
                     Catch
@@ -326,11 +326,6 @@ Partial Public Class FrmMain
                     If response = DialogResult.Yes Then
                         SaveBook(BookRootPath & "\" & BookName & ".wbb", False, False, "")
                         frmSaveMessage.ShowDialog()
-                        Dim openFileDialog1 As New OpenFileDialog()
-                        openFileDialog1.Filter = "(*.wbb)|*.wbb|Alle bestanden (*.*)|*.*"
-                        openFileDialog1.Multiselect = False
-                        openFileDialog1.FileName = BookName
-                        openFileDialog1 = Nothing
                         NewBook()
                         Bookhaschanges = False
                     ElseIf response = DialogResult.No Then
@@ -362,7 +357,6 @@ Partial Public Class FrmMain
             Try
                 'Gooit een error als bestand nog niet afgesloten is
                 Dim s As New FileStream(BookRootPath & "\" & BookName & ".wbb", FileMode.Open, FileAccess.ReadWrite, FileShare.None)
-                Dim size As String = CStr(s.Length)
                 s.Close()
                 ' BookFilePath ends in a separator, so dropping the last character turns
                 ' "...\MyBook\" into "...\MyBook.wbb".
@@ -379,13 +373,13 @@ Partial Public Class FrmMain
 
     Private Sub BtnSelectForecolor_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSelectForecolor.EditValueChanged
         Try
-            If OldVoorgrondKleur <> Mid(Hex(BtnSelectForecolor.EditValue).ToString, 3) Then
+            If OldVoorgrondKleur <> Mid(Hex(BtnSelectForecolor.EditValue), 3) Then
                 ' Eight hex digits mean an alpha byte is included, so it is stripped. Example:
                 ' &HFF336699 gives "336699", and &H99 is left-padded to "000099".
-                If Len(Hex(BtnSelectForecolor.EditValue).ToString) = 8 Then
-                    Voorgrondkleur = Mid(Hex(BtnSelectForecolor.EditValue).ToString, 3, 6)
+                If Len(Hex(BtnSelectForecolor.EditValue)) = 8 Then
+                    Voorgrondkleur = Mid(Hex(BtnSelectForecolor.EditValue), 3, 6)
                 Else
-                    Voorgrondkleur = Hex(BtnSelectForecolor.EditValue).ToString
+                    Voorgrondkleur = Hex(BtnSelectForecolor.EditValue)
                 End If
                 Do Until Len(Voorgrondkleur) >= 6
                     Voorgrondkleur = "0" & Voorgrondkleur
@@ -417,11 +411,11 @@ Partial Public Class FrmMain
 
     Private Sub BtnSelectBackcolor_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSelectBackcolor.EditValueChanged
         Try
-            If OldAchtergrondKleur <> Mid(Hex(BtnSelectBackcolor.EditValue).ToString, 3, 6) Then
-                If Len(Hex(BtnSelectBackcolor.EditValue).ToString) = 8 Then
-                    Achtergrondkleur = Mid(Hex(BtnSelectBackcolor.EditValue).ToString, 3, 6)
+            If OldAchtergrondKleur <> Mid(Hex(BtnSelectBackcolor.EditValue), 3, 6) Then
+                If Len(Hex(BtnSelectBackcolor.EditValue)) = 8 Then
+                    Achtergrondkleur = Mid(Hex(BtnSelectBackcolor.EditValue), 3, 6)
                 Else
-                    Achtergrondkleur = Hex(BtnSelectBackcolor.EditValue).ToString
+                    Achtergrondkleur = Hex(BtnSelectBackcolor.EditValue)
                 End If
                 Do Until Len(Achtergrondkleur) >= 6
                     Achtergrondkleur = "0" & Achtergrondkleur
@@ -510,7 +504,7 @@ Partial Public Class FrmMain
         ColorPicker.Show()
     End Sub
 
-    Private Sub BarButtonItem9_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BtnPickForeColor.ItemClick
+    Private Sub BtnPickForeColor_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BtnPickForeColor.ItemClick
         PickerControl = BtnSelectForecolor
         ColorPicker.Show()
     End Sub

@@ -9,14 +9,14 @@ Public Class FrmNewBook
         Try
             With myFolderBrowser
                 If Directory.Exists(txtfilepath.Text) Then
-                    .SelectedPath = txtfilepath.Text.ToString
+                    .SelectedPath = txtfilepath.Text
                 Else
                     .SelectedPath = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Webbooks"
                 End If
                 If .ShowDialog = DialogResult.OK Then
                     txtfilepath.Text = .SelectedPath
                     ' Load reads this back as the next default folder.
-                    My.Settings.SelectedPathBook = myFolderBrowser.SelectedPath.ToString
+                    My.Settings.SelectedPathBook = myFolderBrowser.SelectedPath
                 End If
             End With
 
@@ -30,7 +30,7 @@ Public Class FrmNewBook
 
     Private Sub BtnSaveOptions_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnSaveOptions.Click
 
-        If Directory.Exists(txtfilepath.Text.ToString) Then
+        If Directory.Exists(txtfilepath.Text) Then
             Call OpenNewBookNow()
         Else
             MessageBox.Show("Path does not exist, please choose a different path.", _
@@ -65,8 +65,7 @@ Public Class FrmNewBook
 
     Private Sub OpenNewBookNow()
 
-        Dim result As New DialogResult
-        result = Nothing
+        Dim result As DialogResult
 
         ' Must run before the overwrite prompt, or the delete below could remove the open book's
         ' file.
@@ -82,7 +81,7 @@ Public Class FrmNewBook
             Exit Sub
         End If
 
-        If File.Exists((txtfilepath.Text) & "\" & txtfilename.Text & ".wbb") Then
+        If File.Exists(txtfilepath.Text & "\" & txtfilename.Text & ".wbb") Then
             result = MessageBox.Show(txtfilename.Text & " already exists." & vbCrLf & _
             "Do you want to overwrite it?", _
             "WebbookBinder", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
@@ -141,8 +140,8 @@ Public Class FrmNewBook
 
     Private Sub txtfilename_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtfilename.KeyDown
 
-        ' Key 13 is Enter, which does what the OK button does, folder check included.
-        If e.KeyValue = 13 Then
+        ' Enter does what the OK button does, folder check included.
+        If e.KeyCode = Keys.Enter Then
             BtnSaveOptions.PerformClick()
         End If
 

@@ -225,8 +225,8 @@ Module Public1
     ''' and two pixels more than its height.
     ''' </summary>
     Public Sub PositioneerInMonitor(ByVal scherm As Form)
-        Dim hoogte As String = (FrmMain.PnlAchtergrondKleur.Height + 2).ToString
-        Dim breedte As String = FrmMain.PnlAchtergrondKleur.Width
+        Dim hoogte As Integer = FrmMain.PnlAchtergrondKleur.Height + 2
+        Dim breedte As Integer = FrmMain.PnlAchtergrondKleur.Width
         scherm.Left = FrmMain.Monitor.Left + FrmMain.PnlAchtergrondKleur.Left
         scherm.Top = FrmMain.Monitor.Top + FrmMain.PnlAchtergrondKleur.Top + 22
         scherm.Width = breedte
@@ -306,7 +306,7 @@ Module Public1
 
     Public Function HFile(ByVal i_HFile As Integer) As String
         Dim sHelpPath As String
-        sHelpPath = Application.StartupPath.ToString
+        sHelpPath = Application.StartupPath
         Select Case i_HFile
             Case 1
                 HFile = sHelpPath & "\webbookbinder.chm"
