@@ -5,7 +5,7 @@ Imports WindowsApp
 Imports WindowsApp.Public1
 
 Public Class BookTests
-    ' Job 1: the window's galleries, language menu and recent-books list are filled at start, and
+    ' The window's galleries, language menu and recent-books list are filled at start, and
     ' a .wbb handed to the program (FrmMain_Load passes it to OpenBook) opens.
     <Fact>
     Sub StartFillsGalleriesAndOpensBook()
@@ -26,7 +26,7 @@ Public Class BookTests
         Assert.Equal("startbook", f.TxtStatusCurrentOpenBook.Caption)
     End Sub
 
-    ' Job 2: the New button makes the folder, the .wbb, the resources, index.html and the XML.
+    ' The New button makes the folder, the .wbb, the resources, index.html and the XML.
     <Fact>
     Sub NewBookWritesFolderWbbAndResources()
         Dim dir As String = App.NewBook("book1")
@@ -40,7 +40,7 @@ Public Class BookTests
         Assert.True(File.Exists(Path.Combine(dir, "pages", "blancpage.jpg")))
     End Sub
 
-    ' Job 2, harmless mistakes: an empty name and the open book's name are refused with a message;
+    ' New book, harmless mistakes: an empty name and the open book's name are refused with a message;
     ' the dialog stays open and no book is made.
     <Theory, InlineData(""), InlineData(Nothing)>
     Sub NewBookRefusesEmptyOrOpenName(ByVal name As String)
@@ -67,7 +67,7 @@ Public Class BookTests
         Assert.Equal(Path.GetFileName(dir), BookName)
     End Sub
 
-    ' Job 3: a PDF's pages show as wait pages, the converter's pages replace them as they come, and
+    ' A PDF's pages show as wait pages, the converter's pages replace them as they come, and
     ' the XML then lists them.
     <Fact>
     Sub ImportPdfConvertsPages()
@@ -93,7 +93,7 @@ Public Class BookTests
         Assert.DoesNotContain("waitpage", Xml(dir))
     End Sub
 
-    ' Job 4: a landscape image imported with the Images button becomes two pages, each stamped
+    ' A landscape image imported with the Images button becomes two pages, each stamped
     ' while the program is unregistered.
     <Fact>
     Sub ImportLandscapeImageMakesTwoStampedPages()
@@ -108,7 +108,7 @@ Public Class BookTests
         Next
     End Sub
 
-    ' Job 5: a click on a thumbnail selects its page; the title goes to the table of contents and
+    ' A click on a thumbnail selects its page; the title goes to the table of contents and
     ' tear-off to the page's entry.
     <Fact>
     Sub SelectedPageGetsTitleAndTearOff()
@@ -209,7 +209,7 @@ Public Class BookTests
         Assert.DoesNotContain("</PageflipDataSet>", Xml(dir))
     End Sub
 
-    ' Job 19: the converter by itself writes a thumbnail and a jpg zoom page per PDF page, at the
+    ' The converter by itself writes a thumbnail and a jpg zoom page per PDF page, at the
     ' sizes asked.
     <Fact>
     Sub ConverterWritesThumbnailsAndZoomPages()

@@ -25,7 +25,7 @@ Public Class FileTests
                End Sub
     End Function
 
-    ' Job 6: Save writes the pages into the .wbb and gives the window back after its message,
+    ' Save writes the pages into the .wbb and gives the window back after its message,
     ' Save as copies the book folder and switches to the copy, and "Yes" to the save prompt on
     ' closing saves again.
     <Fact>
@@ -64,7 +64,7 @@ Public Class FileTests
         Assert.True(File.Exists(copy & ".wbb"))
     End Sub
 
-    ' Job 7: Open loads the chosen book, which Save then writes back in its own folder; a click on
+    ' Open loads the chosen book, which Save then writes back in its own folder; a click on
     ' the recent-books list opens a book and keeps its pin, in the list and in the saved list file.
     <Fact>
     Sub OpenDialogAndRecentBooks()
@@ -93,7 +93,7 @@ Public Class FileTests
         Assert.Contains(File.ReadAllLines(App.LinuxPath(DataPath & "\WBBMRUFiles.ini")), Function(s) App.LinuxPath(s) = App.LinuxPath(second & ".wbb,True"))
     End Sub
 
-    ' Job 8: Save as template writes the .wbt, its folder and the captured preview; the template
+    ' Save as template writes the .wbt, its folder and the captured preview; the template
     ' then appears in the gallery, and a click on it gives a new book the template's colours.
     <Fact>
     Sub SaveAsTemplateAndNewBookFromGallery()
@@ -132,7 +132,7 @@ Public Class FileTests
         End Try
     End Sub
 
-    ' Job 8, harmless mistake: an empty template name saves nothing.
+    ' Save as template, harmless mistake: an empty template name saves nothing.
     <Fact>
     Sub EmptyTemplateNameIsRefused()
         App.NewBook("notemplate")
@@ -142,7 +142,7 @@ Public Class FileTests
         Assert.Equal(before, Directory.GetFileSystemEntries(UserTemplates).Length)
     End Sub
 
-    ' Job 15: with the preview tab showing, Preview writes the book's XML before handing index.html to the opener
+    ' With the preview tab showing, Preview writes the book's XML before handing index.html to the opener
     ' (where none is installed Mono reports it), and the Flash preview tab holds the book's movie.
     <Fact>
     Sub PreviewWritesXmlAndFlashTabShowsBook()
@@ -160,7 +160,7 @@ Public Class FileTests
         Assert.Contains(App.Main().XtraTabFlash.Controls.OfType(Of AxShockwaveFlashObjects.AxShockwaveFlash)(), Function(f) App.LinuxPath(f.Movie) = App.LinuxPath(dir & "/background.swf"))
     End Sub
 
-    ' Job 16: Upload is refused while the book has unsaved changes; once saved, the whole book
+    ' Upload is refused while the book has unsaved changes; once saved, the whole book
     ' folder lands in the FTP path on a local server.
     <Fact>
     Sub UploadRefusedWhileUnsavedThenCopiesBook()
@@ -210,7 +210,7 @@ Public Class FileTests
         End Try
     End Sub
 
-    ' Job 17: a wrong key is refused, the program stays in trial mode and the entries are kept;
+    ' A wrong key is refused, the program stays in trial mode and the entries are kept;
     ' without an e-mail address the button does nothing.
     <Fact>
     Sub RegisterRefusesWrongKey()
@@ -239,7 +239,7 @@ Public Class FileTests
         Assert.Equal("test@example.org", WindowsApp.My.MySettings.Default.UserEmail)
     End Sub
 
-    ' Job 18: the about box shows the version, Help hands the shipped help file to the help
+    ' The about box shows the version, Help hands the shipped help file to the help
     ' library, "Get toolbars" fails only for want of a desktop opener, and Exit with unsaved
     ' changes asks first (Cancel keeps the window).
     <Fact>

@@ -44,7 +44,7 @@ Public Class LookTests
         Return p
     End Function
 
-    ' Job 9: the five colour selectors (as the colour dialog and the hex boxes set them), swap colours.
+    ' The five colour selectors (as the colour dialog and the hex boxes set them), swap colours.
     <Fact>
     Sub ColoursAndSwapFollowIntoXml()
         Dim dir As String = NewBook("colours")
@@ -62,7 +62,7 @@ Public Class LookTests
         Assert.Equal({"FFFFFF", "0xFFFFFF"}, {CStr(F.TxtTooltipColor.EditValue), Xml(dir, "ToolTipsColour")})
     End Sub
 
-    ' Job 9 (BtnPickIndexBackColor, BtnSelectIndexBackcolor_EditValueChanged): the screen colour
+    ' Colours (BtnPickIndexBackColor, BtnSelectIndexBackcolor_EditValueChanged): the screen colour
     ' picker hands the clicked pixel to the index colour, and the XML follows.
     <Fact>
     Sub ScreenPickerSetsIndexBackColor()
@@ -78,7 +78,7 @@ Public Class LookTests
         Assert.False(WindowsApp.My.MyProject.Forms.ColorPicker.Visible)
     End Sub
 
-    ' Job 9 (BtnSaveColorScheme, BarButtonItem23, GalleryColorScheme_GalleryItemClick + ApplyColorScheme):
+    ' Colours (BtnSaveColorScheme, BarButtonItem23, GalleryColorScheme_GalleryItemClick + ApplyColorScheme):
     ' a saved scheme lands in User Defined.wbdc and its gallery item restores it after Default colors.
     <Fact>
     Sub SavedColorSchemeIsAppliedFromGallery()
@@ -100,14 +100,14 @@ Public Class LookTests
         Assert.Equal({"0x111111", "0x222222", "0x333333", "0x444444", "0x555555"}, {Xml(dir, "BackgroundColour"), Xml(dir, "ToolbarBackColor"), Xml(dir, "ButtonColour"), Xml(dir, "ForeColour"), Xml(dir, "ToolTipsColour")})
     End Sub
 
-    ' Job 9 rule: ColorHex pads each part to two upper-case hex digits.
+    ' Colours rule: ColorHex pads each part to two upper-case hex digits.
     <Fact>
     Sub ColorHexPadsEachPart()
         Assert.Equal("0AFF00", App.CallMain("ColorHex", Color.FromArgb(10, 255, 0)))
         Assert.Equal("000000", App.CallMain("ColorHex", Color.Black))
     End Sub
 
-    ' Job 9 rule: the hex boxes take 0-9, a-f, A-F, backspace, tab, enter and delete only.
+    ' Colours rule: the hex boxes take 0-9, a-f, A-F, backspace, tab, enter and delete only.
     <Theory>
     <InlineData("a"c, False), InlineData("F"c, False), InlineData("7"c, False), InlineData(ChrW(8), False), InlineData(ChrW(127), False)>
     <InlineData("g"c, True), InlineData("z"c, True), InlineData(" "c, True), InlineData("#"c, True), InlineData("@"c, True)>
@@ -117,7 +117,7 @@ Public Class LookTests
         Assert.Equal(refused, e.Handled)
     End Sub
 
-    ' Job 10: tiles, background image, animated, solid colour (BtnBackStyle) and gradients.
+    ' Tiles, background image, animated, solid colour (BtnBackStyle) and gradients.
     ' (BtnImportBackground was run by hand: the harness's file answer is not taken by its dialog.)
     <Fact>
     Sub BackgroundsFollowIntoXmlAndResources()
@@ -146,7 +146,7 @@ Public Class LookTests
         group.Items.Remove(group.Items.Last())
     End Sub
 
-    ' Job 11: a picked logo (the pick dialog was run by hand; the harness's file answer is not taken
+    ' A picked logo (the pick dialog was run by hand; the harness's file answer is not taken
     ' here), position by gallery and double-click cycle, offsets, URL and target, hide
     ' (ChkHideLogo joined to ChkButton_CheckedChanged).
     <Fact>
@@ -171,7 +171,7 @@ Public Class LookTests
         Assert.Equal("resources/", Xml(dir, "Logo"))
     End Sub
 
-    ' Job 12: skin gallery unzips the .skn into the book, remove toolbar, select-all with
+    ' Skin gallery unzips the .skn into the book, remove toolbar, select-all with
     ' Refresh (BtnRefreshBook), above/below, opacity (SliderToolbarAlpha) and tooltips on/off
     ' (Rep_ChkToolbarTooltips).
     <Fact>
@@ -195,7 +195,7 @@ Public Class LookTests
         Assert.Equal("false", Xml(dir, "ShowToolTips"))
     End Sub
 
-    ' Job 13: save edited texts as a new language (shown and checked), choose, update, delete;
+    ' Save edited texts as a new language (shown and checked), choose, update, delete;
     ' an empty language name is refused.
     <Fact>
     Sub TooltipLanguagesSaveChooseUpdateDelete()
@@ -227,7 +227,7 @@ Public Class LookTests
         F.XtraTabControl.SelectedTabPage = F.XtraTabFlash ' back from the language tab
     End Sub
 
-    ' Job 14: the option check items (ChkEmboss, ChkGlossyPages, ChkHardCover joined to
+    ' The option check items (ChkEmboss, ChkGlossyPages, ChkHardCover joined to
     ' ChkButton_CheckedChanged), sound (BtnSoundEnable), maximum zoom, zoom box position, font and size.
     <Fact>
     Sub ViewerOptionsFollowIntoXml()
@@ -253,7 +253,7 @@ Public Class LookTests
         Assert.Equal("16", Xml(dir, "FontSize"))
     End Sub
 
-    ' Job 14 rule: the XML writer maps zoom box positions 1 to 9 onto a 3x3 grid, row by row.
+    ' Viewer options rule: the XML writer maps zoom box positions 1 to 9 onto a 3x3 grid, row by row.
     <Theory>
     <InlineData(1, "top", "left"), InlineData(2, "top", "center"), InlineData(3, "top", "right")>
     <InlineData(4, "middle", "left"), InlineData(5, "middle", "center"), InlineData(6, "middle", "right")>
@@ -265,7 +265,7 @@ Public Class LookTests
         Assert.Equal({v, h}, {Xml(dir, "controlBoxVAlign"), Xml(dir, "controlBoxHAlign")})
     End Sub
 
-    ' Job 14 rule: right to left mirrors the table of contents targets (LastPage + 1 - page).
+    ' Viewer options rule: right to left mirrors the table of contents targets (LastPage + 1 - page).
     <Fact>
     Sub RightToLeftMirrorsTableOfContents()
         Dim dir As String = NewBook("rtl")
