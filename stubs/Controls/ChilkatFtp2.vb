@@ -4,7 +4,7 @@ Imports System.Net
 
 Namespace ChilkatDotNet2
 
-    ''' <summary>FrmMain.14 imports ChilkatDotNet2, the name of Chilkat's assembly; this gives the name a namespace.</summary>
+    ''' <summary>FrmMain.Ribbon.vb imports ChilkatDotNet2, the name of Chilkat's assembly; this gives the name a namespace.</summary>
     Public Module ChilkatDotNet2Assembly
     End Module
 
