@@ -4,6 +4,6 @@
 # Files already there are kept (-n), so edited languages, saved templates and colour schemes survive.
 set -e
 DEST="${1:-/usr/share/Syranor/Webbookbinder}"
-SRC="$(dirname "$0")/001_WindowsApp/shareddata"
+SRC="$(dirname "$0")/WindowsApp/shareddata"
 mkdir -p "$DEST/Templates/User Templates"
 cp -Rn "$SRC/." "$DEST/"
