@@ -328,7 +328,7 @@ Partial Public Class FrmMain
     ''' group 0 holds A and group 1 holds B. The function returns 2, which is the index of the
     ''' trailing empty group.
     ''' </summary>
-    Private Function WorkWithDirectory_Background(ByVal aDir As DirectoryInfo, ByVal GroupNr As Integer)
+    Private Function WorkWithDirectory_Background(ByVal aDir As DirectoryInfo, ByVal GroupNr As Integer) As Integer
         Dim dir As DirectoryInfo
         Dim grp As GalleryItemGroup
 
@@ -482,7 +482,7 @@ Partial Public Class FrmMain
 
     End Sub
 
-    Private Function WorkWithDirectory_Animated(ByVal aDir As DirectoryInfo, ByVal GroupNr As Integer)
+    Private Function WorkWithDirectory_Animated(ByVal aDir As DirectoryInfo, ByVal GroupNr As Integer) As Integer
         Dim dir As DirectoryInfo
         Dim grp As GalleryItemGroup
 

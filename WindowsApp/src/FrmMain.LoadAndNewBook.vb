@@ -17,7 +17,6 @@ Partial Public Class FrmMain
       'Make webbooks directory in My documents folder
       Directory.CreateDirectory(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Webbooks")
 
-      Dim D As Font
       Dim oArray As Array
       oArray = Environment.GetCommandLineArgs
       StillLoading = True
@@ -43,8 +42,7 @@ Partial Public Class FrmMain
       XtraTabControl.SelectedTabPage = XtraTabWebbrowser
       LblPageTitle.UseOwnFont = True
       ' 20 pixels regardless of screen DPI. Character set 1 is the GDI default charset.
-      D = New Font("verdana", 20, FontStyle.Regular, GraphicsUnit.Pixel, CType(1, Byte))
-      LblPageTitle.OwnFont = D
+      LblPageTitle.OwnFont = New Font("verdana", 20, FontStyle.Regular, GraphicsUnit.Pixel, CType(1, Byte))
 
       ' TrialVersion is only cleared when the stored license equals the key derived from the user
       ' name and email. Otherwise it keeps its previous value.
@@ -177,7 +175,6 @@ Partial Public Class FrmMain
    ''' padded, e.g. RGB(10, 255, 0) gives "0AFF00".
    ''' </summary>
    Private Function ColorHex(ByVal fcolor As Color) As String
-      Dim s As String
       Dim r, g, b As String
 
       'veroveren r waarde in hex, bv FF
@@ -189,9 +186,7 @@ Partial Public Class FrmMain
       If g.Length = 1 Then g = "0" & g
       If b.Length = 1 Then b = "0" & b
 
-      s = r & g & b
-
-      Return s
+      Return r & g & b
    End Function
 
    ''' <summary>

@@ -58,7 +58,7 @@ Partial Public Class FrmMain
         TurnPage(ThumbNailselectedIndex)
         Generate_Code("XML")
     End Sub
-    Private Function Conversiontest()
+    Private Function Conversiontest() As Boolean
         ' Returns True, after telling the user, while a conversion runs. Callers then abort so the
         ' page data is left unchanged.
         If Converting = True Then
