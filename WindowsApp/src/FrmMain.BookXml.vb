@@ -481,9 +481,9 @@ Partial Public Class FrmMain
         End If
     End Sub
     Private Sub Dropper_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
-        Dim dblClick_pic As PictureBox = DirectCast(sender, PictureBox)
+        Dim drop_pic As PictureBox = DirectCast(sender, PictureBox)
         ' The cast relies on DragEnter having allowed only bitmap data.
-        dblClick_pic.Image = DirectCast(e.Data.GetData(DataFormats.Bitmap), Bitmap)
+        drop_pic.Image = DirectCast(e.Data.GetData(DataFormats.Bitmap), Bitmap)
         ' DragLeave does not follow a drop, so the highlight is reset here.
         sender.backcolor = Color.DimGray
         ' CtrlMask is the Ctrl bit of KeyState, the same test DragEnter uses, so this branch runs

@@ -641,7 +641,6 @@ Partial Public Class FrmMain
         End Try
 
         Dim Paginafile As String
-        Dim image_type As ImageFormat = ImageFormat.Jpeg
         ' The page number is padded to four digits, so page 7 is saved as page0007.jpg.
         Paginafile = ZoomPath & "\page" & Format(LastUsedPageNumber, "0000") & ".jpg"
 
@@ -649,25 +648,24 @@ Partial Public Class FrmMain
         ' image gives two 1000x1400 pages. With an odd width, CInt(2001 / 2) rounds 1000.5 to
         ' 1000, so each half is 1000 wide and the last pixel column is dropped.
         If Bitmap.Width > Bitmap.Height Then
-            Dim Copyrectangle As New Rectangle(0, 0, CInt(Bitmap.Width / 2), Bitmap.Height)
-            Dim Copyrectangle2 As New Rectangle(CInt(Bitmap.Width / 2), 0, CInt(Bitmap.Width / 2), Bitmap.Height)
-            Dim Copyrectangle3 As New Rectangle(0, 0, CInt(Bitmap.Width / 2), Bitmap.Height)
-            Dim Bestandsnaam As String = Path.GetFileNameWithoutExtension(ImageFile)
+            Dim LeftHalf As New Rectangle(0, 0, CInt(Bitmap.Width / 2), Bitmap.Height)
+            Dim RightHalf As New Rectangle(CInt(Bitmap.Width / 2), 0, CInt(Bitmap.Width / 2), Bitmap.Height)
+            Dim HalfPage As New Rectangle(0, 0, CInt(Bitmap.Width / 2), Bitmap.Height)
 
-            Dim A1Bitmap1 As New System.Drawing.Bitmap(Copyrectangle.Width, Copyrectangle.Height)
+            Dim FirstHalf As New System.Drawing.Bitmap(LeftHalf.Width, LeftHalf.Height)
 
-            Using g As Graphics = Graphics.FromImage(A1Bitmap1)
+            Using g As Graphics = Graphics.FromImage(FirstHalf)
                 ' For right-to-left books the right half is saved first, so it gets the lower page
                 ' number.
                 If ChkRightToLeft.Checked = True Then
-                    g.DrawImage(Bitmap, Copyrectangle3, Copyrectangle2, GraphicsUnit.Pixel)
+                    g.DrawImage(Bitmap, HalfPage, RightHalf, GraphicsUnit.Pixel)
                 Else
-                    g.DrawImage(Bitmap, Copyrectangle3, Copyrectangle, GraphicsUnit.Pixel)
+                    g.DrawImage(Bitmap, HalfPage, LeftHalf, GraphicsUnit.Pixel)
                 End If
             End Using
-            A1Bitmap1.Save(Paginafile.Replace("\", "/"), ImageFormat.Jpeg)
-            A1Bitmap1.Dispose()
-            A1Bitmap1 = Nothing
+            FirstHalf.Save(Paginafile.Replace("\", "/"), ImageFormat.Jpeg)
+            FirstHalf.Dispose()
+            FirstHalf = Nothing
 
             AddImagePage(Paginafile)
 
@@ -677,20 +675,20 @@ Partial Public Class FrmMain
             LastPage = LastPage + 1
             LastUsedPageNumber = LastUsedPageNumber + 1
 
-            Dim A1Bitmap As New System.Drawing.Bitmap(Copyrectangle.Width, Copyrectangle.Height)
+            Dim SecondHalf As New System.Drawing.Bitmap(LeftHalf.Width, LeftHalf.Height)
 
 
-            Using g As Graphics = Graphics.FromImage(A1Bitmap)
+            Using g As Graphics = Graphics.FromImage(SecondHalf)
                 If ChkRightToLeft.Checked = True Then
-                    g.DrawImage(Bitmap, Copyrectangle3, Copyrectangle, GraphicsUnit.Pixel)
+                    g.DrawImage(Bitmap, HalfPage, LeftHalf, GraphicsUnit.Pixel)
                 Else
-                    g.DrawImage(Bitmap, Copyrectangle3, Copyrectangle2, GraphicsUnit.Pixel)
+                    g.DrawImage(Bitmap, HalfPage, RightHalf, GraphicsUnit.Pixel)
                 End If
             End Using
             Paginafile = ZoomPath & "\page" & Format(LastUsedPageNumber, "0000") & ".jpg"
-            A1Bitmap.Save(Paginafile.Replace("\", "/"), image_type)
-            A1Bitmap.Dispose()
-            A1Bitmap = Nothing
+            SecondHalf.Save(Paginafile.Replace("\", "/"), ImageFormat.Jpeg)
+            SecondHalf.Dispose()
+            SecondHalf = Nothing
 
             AddImagePage(Paginafile)
 

@@ -24,28 +24,28 @@ Partial Public Class FrmMain
         ' With wire binding on, any change to page order clears IsPrepared.
         If ChkWireBinding.Checked = True Then IsPrepared = False
 
-        Dim temp, tempzoompage As String
-        Dim temp1 As Integer
+        Dim tempimage, temptitle As String
+        Dim tempnumber As Integer
         ' Swaps all five columns of the selected row with the row before it, so the selection must
         ' be page 2 or later. Pagina rows are 1-based and gallery items 0-based, so row i shows in
         ' item i - 1.
-        temp = Pagina(ThumbNailselectedIndex - 1, 1)
+        tempimage = Pagina(ThumbNailselectedIndex - 1, 1)
         Pagina(ThumbNailselectedIndex - 1, 1) = Pagina(ThumbNailselectedIndex, 1)
-        Pagina(ThumbNailselectedIndex, 1) = temp
-        temp1 = Pagina(ThumbNailselectedIndex - 1, 2)
+        Pagina(ThumbNailselectedIndex, 1) = tempimage
+        tempnumber = Pagina(ThumbNailselectedIndex - 1, 2)
         Pagina(ThumbNailselectedIndex - 1, 2) = Pagina(ThumbNailselectedIndex, 2)
-        Pagina(ThumbNailselectedIndex, 2) = temp1
-        tempzoompage = Pagina(ThumbNailselectedIndex - 1, 3)
+        Pagina(ThumbNailselectedIndex, 2) = tempnumber
+        temptitle = Pagina(ThumbNailselectedIndex - 1, 3)
         Pagina(ThumbNailselectedIndex - 1, 3) = Pagina(ThumbNailselectedIndex, 3)
-        Pagina(ThumbNailselectedIndex, 3) = tempzoompage
-        Dim temp4 As Boolean
-        temp4 = Pagina(ThumbNailselectedIndex - 1, 4)
+        Pagina(ThumbNailselectedIndex, 3) = temptitle
+        Dim temptearoff As Boolean
+        temptearoff = Pagina(ThumbNailselectedIndex - 1, 4)
         Pagina(ThumbNailselectedIndex - 1, 4) = Pagina(ThumbNailselectedIndex, 4)
-        Pagina(ThumbNailselectedIndex, 4) = temp4
-        Dim temp5 As String
-        temp5 = Pagina(ThumbNailselectedIndex - 1, 5)
+        Pagina(ThumbNailselectedIndex, 4) = temptearoff
+        Dim tempzoomtype As String
+        tempzoomtype = Pagina(ThumbNailselectedIndex - 1, 5)
         Pagina(ThumbNailselectedIndex - 1, 5) = Pagina(ThumbNailselectedIndex, 5)
-        Pagina(ThumbNailselectedIndex, 5) = temp5
+        Pagina(ThumbNailselectedIndex, 5) = tempzoomtype
 
         Gallery1.Items.Item(ThumbNailselectedIndex - 2).Image = Image.FromFile(Pagina(ThumbNailselectedIndex - 1, 1).Replace("\", "/"))
         Gallery1.Items.Item(ThumbNailselectedIndex - 1).Image = Image.FromFile(Pagina(ThumbNailselectedIndex, 1).Replace("\", "/"))
@@ -72,27 +72,27 @@ Partial Public Class FrmMain
         If Conversiontest() = True Then Exit Sub
         If ChkWireBinding.Checked = True Then IsPrepared = False
 
-        Dim temp, tempzoompage As String
-        Dim temp1 As Integer
+        Dim tempimage, temptitle As String
+        Dim tempnumber As Integer
         ' Mirror of the forward move. It swaps with the next row, so the selection must be before
         ' LastPage.
-        temp = Pagina(ThumbNailselectedIndex + 1, 1)
+        tempimage = Pagina(ThumbNailselectedIndex + 1, 1)
         Pagina(ThumbNailselectedIndex + 1, 1) = Pagina(ThumbNailselectedIndex, 1)
-        Pagina(ThumbNailselectedIndex, 1) = temp
-        temp1 = Pagina(ThumbNailselectedIndex + 1, 2)
+        Pagina(ThumbNailselectedIndex, 1) = tempimage
+        tempnumber = Pagina(ThumbNailselectedIndex + 1, 2)
         Pagina(ThumbNailselectedIndex + 1, 2) = Pagina(ThumbNailselectedIndex, 2)
-        Pagina(ThumbNailselectedIndex, 2) = temp1
-        tempzoompage = Pagina(ThumbNailselectedIndex + 1, 3)
+        Pagina(ThumbNailselectedIndex, 2) = tempnumber
+        temptitle = Pagina(ThumbNailselectedIndex + 1, 3)
         Pagina(ThumbNailselectedIndex + 1, 3) = Pagina(ThumbNailselectedIndex, 3)
-        Pagina(ThumbNailselectedIndex, 3) = tempzoompage
-        Dim temp4 As Boolean
-        temp4 = Pagina(ThumbNailselectedIndex + 1, 4)
+        Pagina(ThumbNailselectedIndex, 3) = temptitle
+        Dim temptearoff As Boolean
+        temptearoff = Pagina(ThumbNailselectedIndex + 1, 4)
         Pagina(ThumbNailselectedIndex + 1, 4) = Pagina(ThumbNailselectedIndex, 4)
-        Pagina(ThumbNailselectedIndex, 4) = temp4
-        Dim temp5 As String
-        temp5 = Pagina(ThumbNailselectedIndex + 1, 5)
+        Pagina(ThumbNailselectedIndex, 4) = temptearoff
+        Dim tempzoomtype As String
+        tempzoomtype = Pagina(ThumbNailselectedIndex + 1, 5)
         Pagina(ThumbNailselectedIndex + 1, 5) = Pagina(ThumbNailselectedIndex, 5)
-        Pagina(ThumbNailselectedIndex, 5) = temp5
+        Pagina(ThumbNailselectedIndex, 5) = tempzoomtype
 
         Gallery1.Items.Item(ThumbNailselectedIndex - 1).Image = Image.FromFile(Pagina(ThumbNailselectedIndex, 1).Replace("\", "/"))
         Gallery1.Items.Item(ThumbNailselectedIndex).Image = Image.FromFile(Pagina(ThumbNailselectedIndex + 1, 1).Replace("\", "/"))
@@ -171,14 +171,14 @@ Partial Public Class FrmMain
     Private Sub BtnPageToFront_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BtnPageToFront.ItemClick
         If Conversiontest() = True Then Exit Sub
         If ChkWireBinding.Checked = True Then IsPrepared = False
-        Dim imagefilename, zoompagefilename As String
+        Dim imagefilename, pagetitle As String
         Dim imagenumber As Integer
-        Dim TempRightToleft As String, Temptearoff As Boolean
+        Dim TempZoomType As String, Temptearoff As Boolean
         imagefilename = Pagina(ThumbNailselectedIndex, 1)
         imagenumber = Pagina(ThumbNailselectedIndex, 2)
-        zoompagefilename = Pagina(ThumbNailselectedIndex, 3)
+        pagetitle = Pagina(ThumbNailselectedIndex, 3)
         Temptearoff = Pagina(ThumbNailselectedIndex, 4)
-        TempRightToleft = Pagina(ThumbNailselectedIndex, 5)
+        TempZoomType = Pagina(ThumbNailselectedIndex, 5)
 
         ' Rows 1 to selected-1 shift down one and the saved row goes to row 1. Example: A B C D E
         ' with D selected becomes D A B C E.
@@ -191,9 +191,9 @@ Partial Public Class FrmMain
         Next Index
         Pagina(1, 1) = imagefilename
         Pagina(1, 2) = imagenumber
-        Pagina(1, 3) = zoompagefilename
+        Pagina(1, 3) = pagetitle
         Pagina(1, 4) = Temptearoff
-        Pagina(1, 5) = TempRightToleft
+        Pagina(1, 5) = TempZoomType
         Gallery1.Items.Clear()
         For Index = 1 To LastPage Step 1
             ToonPreviewImages(Index)
@@ -205,14 +205,14 @@ Partial Public Class FrmMain
     Private Sub BtnPageToBack_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BtnPageToBack.ItemClick
         If Conversiontest() = True Then Exit Sub
         If ChkWireBinding.Checked = True Then IsPrepared = False
-        Dim imagefilename, zoompagefilename As String
+        Dim imagefilename, pagetitle As String
         Dim imagenumber As Integer
-        Dim TempRightToleft As String, Temptearoff As Boolean
+        Dim TempZoomType As String, Temptearoff As Boolean
         imagefilename = Pagina(ThumbNailselectedIndex, 1)
         imagenumber = Pagina(ThumbNailselectedIndex, 2)
-        zoompagefilename = Pagina(ThumbNailselectedIndex, 3)
+        pagetitle = Pagina(ThumbNailselectedIndex, 3)
         Temptearoff = Pagina(ThumbNailselectedIndex, 4)
-        TempRightToleft = Pagina(ThumbNailselectedIndex, 5)
+        TempZoomType = Pagina(ThumbNailselectedIndex, 5)
 
         ' Rows after the selection shift up one and the saved row goes to LastPage. Example: A B C
         ' D E with B selected becomes A C D E B.
@@ -225,9 +225,9 @@ Partial Public Class FrmMain
         Next Index
         Pagina(LastPage, 1) = imagefilename
         Pagina(LastPage, 2) = imagenumber
-        Pagina(LastPage, 3) = zoompagefilename
+        Pagina(LastPage, 3) = pagetitle
         Pagina(LastPage, 4) = Temptearoff
-        Pagina(LastPage, 5) = TempRightToleft
+        Pagina(LastPage, 5) = TempZoomType
         Gallery1.Items.Clear()
         For Index = 1 To LastPage Step 1
             ToonPreviewImages(Index)

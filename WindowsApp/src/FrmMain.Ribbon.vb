@@ -22,7 +22,7 @@ Partial Public Class FrmMain
         ' Use this property to set the filename of the image that is to be drawn and manipulated by the control
         ImageViewer.FileName = Imagefile
 
-        Dim BookName As String = Path.GetFileNameWithoutExtension(Imagefile)
+        Dim ImageName As String = Path.GetFileNameWithoutExtension(Imagefile)
         ' LastPage is read once at entry. The saved file, the Pagina row and the gallery item all
         ' go to this slot.
         Dim InsertLastPage As Integer = LastPage
@@ -65,7 +65,7 @@ Partial Public Class FrmMain
         End If
 
         'Use this sub to save the image to a file
-        ImageViewer.SaveBySize(BookFilePath + PageDir + "\" + BookName, Mid(Path.GetExtension(Imagefile), 2), JpgPageWidth, JpgPageHeight)
+        ImageViewer.SaveBySize(BookFilePath + PageDir + "\" + ImageName, Mid(Path.GetExtension(Imagefile), 2), JpgPageWidth, JpgPageHeight)
         'Direct save must be used when using animated Gif 
         ImageViewer.FileName = ""
 

@@ -171,7 +171,6 @@ Partial Public Class FrmMain
 
     Private Function WorkWithDirectory_Templates(ByVal aDir As DirectoryInfo, ByVal GroupNr As Integer) As Integer
         Dim mfi As DirectoryInfo
-        Dim mmsub As DirectoryInfo = Nothing
         For Each mfi In aDir.GetDirectories
             Dim mGroup As New GalleryItemGroup
             mGroup.Caption = mfi.Name
@@ -217,14 +216,14 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub Gallerytemplates_Gallery_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.Ribbon.GalleryItemClickEventArgs) Handles GalleryTemplates.ItemClick
-        Dim RootPath As String
+        Dim TemplateFile As String
 
-        RootPath = CStr(e.Item.Tag)
+        TemplateFile = CStr(e.Item.Tag)
 
         XtraTabFlash.Focus()
         ' The template's files sit in a folder named after the .wbt without its extension, e.g.
         ' Templates\Blue\Ocean.
-        Dim sourcepath As String = Path.GetDirectoryName(RootPath) & "\" & Path.GetFileNameWithoutExtension(RootPath)
+        Dim sourcepath As String = Path.GetDirectoryName(TemplateFile) & "\" & Path.GetFileNameWithoutExtension(TemplateFile)
         Try
             ' BookFilePath ends with a separator, which is cut off here: "C:\Books\MyBook\"
             ' becomes "C:\Books\MyBook". The fallback below appends file names to it directly.
@@ -257,7 +256,7 @@ Partial Public Class FrmMain
             Try
                 ' Loading the template replaces the current content, which the next step writes
                 ' out under the current book name.
-                OpenBook(RootPath, True)
+                OpenBook(TemplateFile, True)
                 wait(50)
             Catch ex As Exception
                 Tries += 1
