@@ -93,6 +93,16 @@ Module App
     End Sub
 
     Private Sub AnswerFileDialog(ByVal f As Form, ByVal path As String)
+        ' Mono's file dialog makes thumbnails of the folder's images on a thread that holds a lock
+        ' while it waits for this thread, and Open takes that lock: stop the thumbnails first and let
+        ' a pending one through, or the two wait for each other.
+        Dim view As Control = Controls(f).First(Function(c) c.GetType().Name = "MWFFileView")
+        Dim creator As Object = view.GetType().GetField("thumbCreator", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(view)
+        If creator IsNot Nothing Then creator.GetType().GetField("stopped", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(creator, True)
+        For i As Integer = 1 To 5
+            Threading.Thread.Sleep(20)
+            Application.DoEvents()
+        Next
         Dim combos = Controls(f).OfType(Of ComboBox)().Where(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox))
         combos.First().Text = path
         Controls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Open" OrElse b.Text.Replace("&", "") = "Save").PerformClick()
